@@ -1,0 +1,3 @@
+Public Interface IDataSet
+    Property DataSet() As DataSet
+End Interface
