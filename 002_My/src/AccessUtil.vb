@@ -33,6 +33,9 @@ Module AccessUtil
             Dim hash As String = Reader.GetString(1)
 
             If StrPassword = hash Then
+                Current_User = StrLogin
+                Loggin = StrLogin
+                UserId = CInt(Reader("id_uzytkownik"))
                 Conn.Close()
                 Return True
             End If

@@ -51,19 +51,19 @@ Public Class frmUwagi
 
             Dim Place As String = SysParamDAO.GetStringValue("Nazwa", "Place")
 
-            ServerAddress = DortanexEST.GetSystemConfig().GetSection("email").GetSection("server").GetValue()
+            ServerAddress = SigmaEST.GetSystemConfig().GetSection("email").GetSection("server").GetValue()
             ' Integer.Parse throws if the configured port is missing or not a whole number; the
             ' Catch then skips every later setting and the read-only check.
-            SMTPPort = Integer.Parse(DortanexEST.GetSystemConfig().GetSection("email").GetSection("port").GetValue())
-            LoginToSMTP = DortanexEST.GetSystemConfig().GetSection("email").GetSection("login").GetValue()
-            PasswordToSMTP = DortanexEST.GetSystemConfig().GetSection("email").GetSection("password").GetValue()
-            EmailFrom = DortanexEST.GetSystemConfig().GetSection("email").GetSection("email-from").GetValue()
-            EmailTo = DortanexEST.GetSystemConfig().GetSection("email").GetSection("email-to").GetValue()
+            SMTPPort = Integer.Parse(SigmaEST.GetSystemConfig().GetSection("email").GetSection("port").GetValue())
+            LoginToSMTP = SigmaEST.GetSystemConfig().GetSection("email").GetSection("login").GetValue()
+            PasswordToSMTP = SigmaEST.GetSystemConfig().GetSection("email").GetSection("password").GetValue()
+            EmailFrom = SigmaEST.GetSystemConfig().GetSection("email").GetSection("email-from").GetValue()
+            EmailTo = SigmaEST.GetSystemConfig().GetSection("email").GetSection("email-to").GetValue()
 
             EmailSubject = "Uwaga na temat działania systemu Dortanex Środki Trwałe od " + Place
 
             ' Read-only users can still type and close; only sending is blocked.
-            If (DortanexEST.HasFormReadOnlyAccess(FORM_NAME)) Then
+            If (SigmaEST.HasFormReadOnlyAccess(FORM_NAME)) Then
                 PrepareFormForReadOnlyAccess()
             End If
 

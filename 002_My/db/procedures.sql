@@ -1,0 +1,1 @@
+-- Procedures of the program (filled in by later work).
