@@ -1,7 +1,7 @@
 #!/usr/bin/env bash
 # Starts what the program needs on this machine: PostgreSQL 15 with the program's database
 # (role sigma/sigma, database sigmaest, loaded from 002_My/db when it is new), the SQL Server
-# stand-in on 127.0.0.1,14330 and an SMTP server on 127.0.0.1:2525.
+# stand-in on 127.0.0.1,14330, the backup folder /tmp/sigmaest-backup and an SMTP server on 127.0.0.1:2525.
 # Use: stubs/start-services.sh [--fresh]   (--fresh drops and reloads the database)
 set -euo pipefail
 root=$(cd "$(dirname "$0")/.." && pwd)
@@ -14,6 +14,9 @@ psql_admin() { runuser -u postgres -- psql -v ON_ERROR_STOP=1 -qAt "$@"; }
 if [ "$(psql_admin -c "select 1 from pg_roles where rolname = 'sigma'")" != 1 ]; then
   psql_admin -c "create role sigma login password 'sigma'"
 fi
+# The backup procedure writes its files on the server into TKonfiguracja's katalog_archiwizacji.
+psql_admin -c "grant pg_write_server_files to sigma"
+install -d -o postgres -g postgres /tmp/sigmaest-backup
 if [ "${1:-}" = "--fresh" ]; then
   psql_admin -c "drop database if exists sigmaest with (force)"
 fi

@@ -94,12 +94,11 @@ Public Class ResultWriter
             Dim column As NpgsqlDbColumn = Columns(i)
             Writer.WriteInt(0)
             Dim flags As Integer = If(column.AllowDBNull = False, 0, 1)
+            ' SqlClient reads a column as updatable from bit 3 alone.
             If column.IsAutoIncrement = True Then
                 flags = flags Or &H10
-            ElseIf Not KeyInfo Then
+            ElseIf Not KeyInfo OrElse (column.IsReadOnly <> True AndAlso Not String.IsNullOrEmpty(column.BaseTableName)) Then
                 flags = flags Or &H8
-            ElseIf column.IsReadOnly <> True AndAlso Not String.IsNullOrEmpty(column.BaseTableName) Then
-                flags = flags Or &H4
             End If
             Writer.WriteUShort(flags)
             Select Case Kinds(i)

@@ -4,8 +4,10 @@ Imports System.Text.RegularExpressions
 
 Public Module SqlTranslator
 
-    ''' <summary>Splits a batch at the semicolons outside quotes and brackets.</summary>
+    ''' <summary>Splits a batch into statements at the semicolons outside quotes and brackets.</summary>
     Public Function SplitStatements(batch As String) As List(Of String)
+        ' SqlClient appends SET FMTONLY / NO_BROWSETABLE to the statement without a semicolon.
+        batch = Regex.Replace(batch, "\bset\s+(fmtonly|no_browsetable)\s+(on|off)\b", ";$0;", RegexOptions.IgnoreCase)
         Dim result As New List(Of String)
         Dim current As New StringBuilder
         Dim quote As Char = ChrW(0)
