@@ -298,8 +298,14 @@ Public Class TdsSession
     ''' NO_BROWSETABLE switch to metadata only and key information. An error ends the batch.
     ''' </summary>
     Private Sub Execute(batch As String, parameters As List(Of NpgsqlParameter), isRpc As Boolean)
+        If Environment.GetEnvironmentVariable("SQLSERVER_TRACE") = "1" Then
+            Console.WriteLine(If(isRpc, "rpc: ", "batch: ") & batch & " -- " & String.Join(", ", parameters.Select(Function(p) p.ParameterName & "=" & Convert.ToString(p.Value))))
+        End If
         Dim doneToken As Byte = If(isRpc, CByte(&HFF), CByte(&HFD))
         Dim failed As Boolean = False
+        ' What an RPC sets with SET lasts only until it returns, as in SQL Server's procedures.
+        Dim outerFmtOnly As Boolean = FmtOnly
+        Dim outerNoBrowseTable As Boolean = NoBrowseTable
         For Each statement As String In SqlTranslator.SplitStatements(batch)
             Dim setOption As Match = Regex.Match(statement, "^set\s+(\w+)\s+(\w+)$", RegexOptions.IgnoreCase)
             If setOption.Success Then
@@ -324,6 +330,8 @@ Public Class TdsSession
         Next
         Dim status As UShort = If(failed, TdsWriter.DONE_ERROR, TdsWriter.DONE_FINAL)
         If isRpc Then
+            FmtOnly = outerFmtOnly
+            NoBrowseTable = outerNoBrowseTable
             Writer.WriteByte(&H79)
             Writer.WriteInt(0)
             Writer.WriteDone(&HFE, status, 0)

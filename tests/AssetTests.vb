@@ -1,0 +1,65 @@
+Public Class AssetTests
+
+    <Fact>
+    Public Sub AssetIsAddedEditedAndDeletedAndADuplicateIsRefused()
+        Database.Connect()
+        Dim id As Integer = Database.AddAsset("A1", 100)
+        Dim dao As New PermanentAssetsDAO
+        dao.InitDAO(Database.TestYear)
+
+        Dim duplicate As New frmSrodkiTrwaleSzczegoly(dao, Database.TestYear)
+        duplicate.Show()
+        duplicate.txtClassificator.Text = "A1"
+        duplicate.txtNumber.Text = "100"
+        duplicate.txtName.Text = "Kopia"
+        duplicate.txtPrice.Text = "10"
+        duplicate.cmbAmortizationTypes.SelectedIndex = 1
+        duplicate.btSave.PerformClick()
+        Assert.Equal("Istnieje już taki środek trwały", duplicate.ErrorProvider.GetError(duplicate.txtNumber))
+        duplicate.Dispose()
+
+        Dim edit As New frmSrodkiTrwaleSzczegoly(dao, id, Database.TestYear, False)
+        edit.Show()
+        edit.txtName.Text = "Komputer"
+        edit.btSave.PerformClick()
+        Assert.Equal("Komputer", Database.Scalar("Select nazwa From TSrodkiTrwale Where id_srodek_trwaly = @p0", id))
+
+        dao.Delete(id)
+        Assert.Equal(0, CInt(Database.Scalar("Select count(*) From TSrodkiTrwale Where id_srodek_trwaly = @p0", id)))
+    End Sub
+
+    <Fact>
+    Public Sub EditingAskedBeforeClosingWithUnsavedChanges()
+        Database.Connect()
+        Dim id As Integer = Database.AddAsset("A2", 200)
+        Dim dao As New PermanentAssetsDAO
+        dao.InitDAO(Database.TestYear)
+        Dim edit As New frmSrodkiTrwaleSzczegoly(dao, id, Database.TestYear, False)
+        Dim stayedOpen As Boolean
+        Ui.OnForm(Of frmSrodkiTrwaleSzczegoly)(Sub(f)
+                                                   f.txtName.Text = "Zmieniona"
+                                                   Ui.AnswerMessageBox(DialogResult.No)
+                                                   f.btCancel.PerformClick()
+                                                   stayedOpen = f.Visible
+                                                   Ui.AnswerMessageBox(DialogResult.Yes)
+                                                   f.btCancel.PerformClick()
+                                               End Sub)
+        edit.ShowDialog()
+        Assert.True(stayedOpen)
+        Assert.Equal("Środek A2200", Database.Scalar("Select nazwa From TSrodkiTrwale Where id_srodek_trwaly = @p0", id))
+    End Sub
+
+    <Fact>
+    Public Sub SearchFiltersTheAssetListByKlrst()
+        Dim main As WinSigmaEST = Database.MainWindow()
+        Database.AddAsset("S1", 1)
+        Database.AddAsset("S2", 2)
+        Dim application As frmAplikacja = main.MdiChildren.OfType(Of frmAplikacja).Single
+        application.txtNumber.Text = "S2"
+        application.btSearch.PerformClick()
+        Dim rows As DataRowCollection = CType(application.grdPernamentAssets.DataSource, DataView).Table.Rows
+        Assert.Equal(1, rows.Count)
+        Assert.Equal("S2", rows(0)("klrst"))
+    End Sub
+
+End Class
