@@ -176,6 +176,11 @@ create function EST_ExportujXML(p_lista varchar) returns text as $$
     where t.id_transakcja = any (string_to_array(p_lista, ',')::integer[]);
 $$ language sql;
 
+-- The value of attribute p_nazwa of an exported document.
+create function EST_atrybut(p_dokument xml, p_nazwa text) returns text as $$
+    select (xpath('/dokument/@' || p_nazwa, p_dokument))[1]::text;
+$$ language sql;
+
 -- Adds the documents of such an XML text to year p_rok, the asset found by klrst and inventory
 -- number (made when it is missing), the type by symbol, the month by number; NULL adds nothing.
 create function EST_ImportujXML(p_xml text, p_rok integer) returns void as $$
@@ -191,20 +196,20 @@ begin
     end if;
     for d in select unnest(xpath('/dokumenty/dokument', p_xml::xml)) loop
         select id_srodek_trwaly into v_srodek from TSrodkiTrwale where id_okres_bilansowy = v_okres_bilansowy
-            and klrst = (xpath('@klrst', d))[1]::text and numer_inwentarzowy = ((xpath('@numer_inwentarzowy', d))[1]::text)::integer;
+            and klrst = EST_atrybut(d, 'klrst') and numer_inwentarzowy = EST_atrybut(d, 'numer_inwentarzowy')::integer;
         if v_srodek is null then
             insert into TSrodkiTrwale (id_okres_bilansowy, klrst, numer_inwentarzowy, nazwa)
-            values (v_okres_bilansowy, (xpath('@klrst', d))[1]::text, ((xpath('@numer_inwentarzowy', d))[1]::text)::integer, (xpath('@nazwa', d))[1]::text)
+            values (v_okres_bilansowy, EST_atrybut(d, 'klrst'), EST_atrybut(d, 'numer_inwentarzowy')::integer, EST_atrybut(d, 'nazwa'))
             returning id_srodek_trwaly into v_srodek;
         end if;
-        v_rodzaj := (select id_rodzaj_transakcji from TRodzajeTransakcji where symbol_transakcji = (xpath('@rodzaj', d))[1]::text);
-        v_okres := (select id_okres from TOkresy where id_okres_bilansowy = v_okres_bilansowy and miesiac = ((xpath('@miesiac', d))[1]::text)::integer);
+        v_rodzaj := (select id_rodzaj_transakcji from TRodzajeTransakcji where symbol_transakcji = EST_atrybut(d, 'rodzaj'));
+        v_okres := (select id_okres from TOkresy where id_okres_bilansowy = v_okres_bilansowy and miesiac = EST_atrybut(d, 'miesiac')::integer);
         insert into TTransakcje (id_okres_bilansowy, id_okres, id_okres_przyjecia, id_srodek_trwaly, id_rodzaj_transakcji, numer_transakcji,
                                  data_transakcji, uwagi, wartosc_poczatkowa, wartosc_umorzenia, wartosc_amortyzacji)
         values (v_okres_bilansowy, v_okres, v_okres, v_srodek, v_rodzaj, EST_nastepny_numer(v_okres_bilansowy, v_rodzaj),
-                ((xpath('@data', d))[1]::text)::date, (xpath('@uwagi', d))[1]::text,
-                ((xpath('@wartosc_poczatkowa', d))[1]::text)::numeric, ((xpath('@wartosc_umorzenia', d))[1]::text)::numeric,
-                ((xpath('@wartosc_amortyzacji', d))[1]::text)::numeric);
+                EST_atrybut(d, 'data')::date, EST_atrybut(d, 'uwagi'),
+                EST_atrybut(d, 'wartosc_poczatkowa')::numeric, EST_atrybut(d, 'wartosc_umorzenia')::numeric,
+                EST_atrybut(d, 'wartosc_amortyzacji')::numeric);
     end loop;
 end;
 $$ language plpgsql;

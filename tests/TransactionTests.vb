@@ -1,0 +1,90 @@
+Public Class TransactionTests
+
+    ''' <summary>Adds a document in frmTransakcje for the asset picked in frmSrodkiTrwaleWybor.</summary>
+    Private Shared Sub AddDocument(ByVal form As frmTransakcje, ByVal assetId As Integer)
+        Ui.OnForm(Of frmSrodkiTrwaleWybor)(Sub(picker)
+                                               picker.SetPermanentAssetsId(assetId)
+                                               picker.btnOk.PerformClick()
+                                           End Sub)
+        form.tsbAdd.PerformClick()
+    End Sub
+
+    Private Shared Function Documents(ByVal form As frmTransakcje, ByVal assetId As Integer) As DataRow()
+        Return CType(form.grdTransactions.DataSource, DataTable).Select("id_srodek_trwaly = " & assetId, "numer_transakcji")
+    End Function
+
+    <Fact>
+    Public Sub DocumentsAreNumberedSavedFilteredEditedAndDeleted()
+        Dim main As WinSigmaEST = Database.MainWindow()
+        Dim assetId As Integer = Database.AddAsset("T", 1)
+        Dim form As New frmTransakcje(main, 1)
+        form.Show()
+        form.cmbType.SelectedIndex = 1
+        AddDocument(form, assetId)
+        AddDocument(form, assetId)
+        form.tsbSave.PerformClick()
+        Dim type As Object = form.cmbType.SelectedValue
+        Assert.Equal(2, CInt(Database.Scalar("Select count(*) From TTransakcje Where id_srodek_trwaly = @p0 And id_rodzaj_transakcji = @p1", assetId, type)))
+        Dim numbers As Integer() = Documents(form, assetId).Select(Function(r) CInt(r("numer_transakcji"))).ToArray
+        Assert.Equal(numbers(0) + 1, numbers(1))
+
+        form.txtNumber.Text = numbers(1).ToString
+        form.btFilter.PerformClick()
+        Dim second As DataRow = Documents(form, assetId).Single
+        second("uwagi") = "Faktura 12"
+        form.tsbSave.PerformClick()
+        Assert.Equal("Faktura 12", Database.Scalar("Select uwagi From TTransakcje Where id_srodek_trwaly = @p0 And numer_transakcji = @p1", assetId, numbers(1)))
+
+        form.txtNumber.Text = ""
+        form.txtKlrst.Text = "T"
+        form.btFilter.PerformClick()
+        Assert.Equal(2, Documents(form, assetId).Length)
+        form.grdTransactions.CurrentCell = form.grdTransactions.Rows(0).Cells(2)
+        Ui.AnswerMessageBox(DialogResult.OK)
+        form.tsbDelete.PerformClick()
+        Assert.Equal(1, CInt(Database.Scalar("Select count(*) From TTransakcje Where id_srodek_trwaly = @p0", assetId)))
+        form.Close()
+    End Sub
+
+    <Fact>
+    Public Sub OpeningBalanceDocumentGoesToMonthZeroAsBO()
+        Dim main As WinSigmaEST = Database.MainWindow()
+        Dim assetId As Integer = Database.AddAsset("BO", 1)
+        Dim form As New frmTransakcje(main, 0)
+        form.Show()
+        AddDocument(form, assetId)
+        Documents(form, assetId).Single()("wartosc_poczatkowa") = 1200D
+        form.tsbSave.PerformClick()
+        Assert.Equal("BO", Database.Scalar("Select r.symbol_transakcji From TTransakcje t Join TRodzajeTransakcji r On r.id_rodzaj_transakcji = t.id_rodzaj_transakcji Where t.id_srodek_trwaly = @p0", assetId))
+        Assert.Equal(0, CInt(Database.Scalar("Select o.miesiac From TTransakcje t Join TOkresy o On o.id_okres = t.id_okres Where t.id_srodek_trwaly = @p0", assetId)))
+        form.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ExportedDocumentsAreImportedIntoAnotherYearAndListedAsEvents()
+        Database.MainWindow()
+        Dim assetId As Integer = Database.AddAsset("X", 1)
+        Database.Scalar("Insert Into TTransakcje (id_okres_bilansowy, id_okres, id_srodek_trwaly, id_rodzaj_transakcji, numer_transakcji, wartosc_poczatkowa) " &
+                        "Select o.id_okres_bilansowy, o.id_okres, @p0, r.id_rodzaj_transakcji, r.id_rodzaj_transakcji, 500 From TOkresy o, TRodzajeTransakcji r " &
+                        "Where o.id_okres_bilansowy = (Select id_okres_bilansowy From TSrodkiTrwale Where id_srodek_trwaly = @p0) And o.miesiac = 3 And r.symbol_transakcji In ('OT', 'LT')", assetId)
+        Dim ids As String = String.Join(",", {"OT", "LT"}.Select(Function(s) Database.Scalar("Select t.id_transakcja From TTransakcje t Join TRodzajeTransakcji r On r.id_rodzaj_transakcji = t.id_rodzaj_transakcji Where t.id_srodek_trwaly = @p0 And r.symbol_transakcji = @p1", assetId, s).ToString))
+
+        Dim xml As String = CStr(Database.Scalar("select dbo.EST_ExportujXML(@p0) as miesiac", ids))
+        Database.Scalar("Exec EST_UtworzOkresBilansowy @p0, 1", 2040)
+        Database.Scalar("exec EST_ImportujXML @p0,@p1 ", xml, 2040)
+        Database.Scalar("exec EST_ImportujXML @p0,@p1 ", DBNull.Value, 2040)
+
+        Dim dao As New TransactionsDAO
+        dao.InitDAO(2040)
+        Dim imported As DataTable = dao.GetDataTable
+        Assert.Equal(2, imported.Rows.Count)
+        Assert.Equal("X", Database.Scalar("Select klrst From TSrodkiTrwale Where id_srodek_trwaly = @p0", imported.Rows(0)("id_srodek_trwaly")))
+        Assert.Equal(3, CInt(Database.Scalar("Select miesiac From TOkresy Where id_okres = @p0", imported.Rows(0)("id_okres"))))
+
+        Dim events As New frmZdarzenia
+        events.Show()
+        Assert.Contains(CType(events.grdEvents.DataSource, DataTable).Rows.Cast(Of DataRow), Function(r) CInt(r("id_srodek_trwaly")) = assetId)
+        events.Close()
+    End Sub
+
+End Class
