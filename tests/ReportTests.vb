@@ -1,0 +1,95 @@
+Imports Microsoft.Reporting.WinForms
+Imports SigmaReports
+
+Public Class ReportTests
+
+    Private Const CardPath As String = "Raporty\Karta środka Trwałego.rdl"
+
+    ''' <summary>A report of the transaction types whose symbols a multi-value parameter lists.</summary>
+    Private Shared Function TypesReport() As String
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "rodzaje.rdl")
+        IO.File.WriteAllText(path,
+            "<Report><ReportParameters><ReportParameter Name=""symbole""><DataType>String</DataType><MultiValue>true</MultiValue>" &
+            "<DefaultValue><Values><Value>OT</Value><Value>LT</Value></Values></DefaultValue></ReportParameter></ReportParameters>" &
+            "<DataSets><DataSet Name=""Rodzaje""><Query><QueryParameters><QueryParameter Name=""@symbole""><Value>=Parameters!symbole.Value</Value>" &
+            "</QueryParameter></QueryParameters><CommandText>Select symbol_transakcji From TRodzajeTransakcji Where symbol_transakcji In (@symbole) Order By 1</CommandText>" &
+            "</Query></DataSet></DataSets></Report>")
+        Return path
+    End Function
+
+    <Fact>
+    Public Sub DefinitionGivesParametersTypesQueriesAndTheirMapping()
+        Dim report As New SigmaReport("Local", "Karta", CardPath, Nothing)
+        report.LoadDefinition()
+        Assert.Equal({"id_srodek_trwaly", "rok"}, report.GetReportParameterNames)
+        Assert.Equal("Integer", report.GetParameterType("rok"))
+        Assert.True(report.IsEmptyParameter("rok"))
+        Assert.Equal({"SrodekTrwaly", "Dokumenty"}, report.GetDataSets.Select(Function(d) d.GetName))
+        Dim documents As ReportDataSet = report.GetDataSets(1)
+        Assert.Contains("From TTransakcje t", documents.GetSql)
+        Assert.Equal({"@id_srodek_trwaly", "@rok"}, documents.GetParameterNames)
+        report.SetReportParameterValue("rok", "2031")
+        Assert.Equal("rok", report.GetReportParameterName("Dokumenty", "@rok"))
+        Assert.Equal("2031", report.GetDataSetParameterValue("Dokumenty", "@rok"))
+
+        Dim types As New SigmaReport("Local", "Rodzaje", TypesReport(), Nothing)
+        types.LoadDefinition()
+        Assert.Equal({"OT", "LT"}, CType(types.GetDataSetParameterValue("Rodzaje", "@symbole"), String()))
+        types.GetDataSets(0).ReplaceInClauseParam("symbole", "'OT','LT'")
+        Assert.EndsWith("In ('OT','LT') Order By 1", types.GetDataSets(0).GetSql)
+    End Sub
+
+    <Fact>
+    Public Sub PreviewFillsTheViewerWithTheRowsOfEachQuery()
+        Database.Connect()
+        Dim assetId As Integer = Database.AddAsset("R", 7)
+        Dim parameters As New List(Of ReportParameter) From {New ReportParameter("id_srodek_trwaly", assetId.ToString), New ReportParameter("rok", Database.TestYear.ToString)}
+        Dim preview As New frmPodgladRaportu(CardPath, SigmaEST.GetSqlConnection(), parameters)
+        preview.Show()
+        Dim asset As DataTable = CType(preview.viewer.LocalReport.DataSources(0).Value, DataTable)
+        Assert.Equal("Środek R7", asset.Rows.Cast(Of DataRow).Single()("nazwa"))
+        Assert.Contains("Środek R7", preview.viewer.ReportText)
+        preview.Close()
+
+        Dim types As New SigmaReport("Local", "Rodzaje", TypesReport(), SigmaEST.GetSqlConnection())
+        types.LoadDefinition()
+        Dim listed As New frmPodgladRaportu(types, SigmaEST.GetSqlConnection())
+        Ui.OnForm(Of frmParametryRaportu)(Sub(f) f.btOK.PerformClick())
+        listed.Show()
+        Dim rows As DataTable = CType(listed.viewer.LocalReport.DataSources(0).Value, DataTable)
+        Assert.Equal({"LT", "OT"}, rows.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
+        listed.Close()
+    End Sub
+
+    <Fact>
+    Public Sub CancelOnTheFirstAskClosesThePreview()
+        Database.Connect()
+        Dim report As New SigmaReport("Local", "Karta", CardPath, SigmaEST.GetSqlConnection())
+        report.LoadDefinition()
+        Dim preview As New frmPodgladRaportu(report, SigmaEST.GetSqlConnection())
+        Ui.OnForm(Of frmParametryRaportu)(Sub(f) f.btCancel.PerformClick())
+        preview.Show()
+        Assert.True(preview.DoNotViewReport)
+        Assert.False(preview.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub ReportListShowsTheAssetCardAndTheExampleConfigurationsThreeKinds()
+        Dim folder As New frmRaporty(SigmaEST.GetPathToReports(), Nothing)
+        folder.Show()
+        Assert.Contains("Karta środka Trwałego.rdl", folder.tvReports.Nodes("L").Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+        folder.Close()
+
+        Dim configured As New frmRaporty(IO.Path.GetFullPath("..\..\..\..\001_SigmaReports\example\reports.xml"), Nothing, Nothing, Nothing)
+        configured.Show()
+        Assert.Equal({1, 1, 1}, {"L", "R", "O"}.Select(Function(k) configured.tvReports.Nodes(k).Nodes.Count))
+        configured.Close()
+
+        Dim remote As New frmPodgladRaportu(New SigmaReport("Remote", "Zestawienie", "/Sigma/Zestawienie", Nothing), "http://localhost/ReportServer")
+        remote.Show()
+        Assert.Contains("http://localhost/ReportServer", remote.viewer.ReportText)
+        Assert.Contains("/Sigma/Zestawienie", remote.viewer.ReportText)
+        remote.Close()
+    End Sub
+
+End Class
