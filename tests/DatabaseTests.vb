@@ -27,4 +27,12 @@ Public Class DatabaseTests
         Assert.Equal(0, CInt(Database.Scalar("Select count(*) From TMiejsca Where symbol = @p0", "T1")))
     End Sub
 
+    <Fact>
+    Public Sub NullParametersTakeTheirTypeAndErrorsComeBackAsSqlException()
+        Assert.Equal(5, CInt(Database.Scalar("Select IsNull(@p0, 5)", DBNull.Value)))
+        Dim failure As SqlException = Assert.Throws(Of SqlException)(Function() Database.Scalar("Select * From TBrak"))
+        Assert.Contains("tbrak", failure.Message)
+        Assert.Equal(1, CInt(Database.Scalar("Select count(*) From TParametrySystemu Where nazwa = @p0", "wersja_procedur")))
+    End Sub
+
 End Class

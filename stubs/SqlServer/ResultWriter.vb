@@ -33,25 +33,30 @@ Public Class ResultWriter
         Columns = reader.GetColumnSchema()
     End Sub
 
-    ''' <summary>Sends the result set and returns its number of rows.</summary>
-    Public Function Write() As Long
-        Dim rows As New List(Of Object())
+    Private ReadOnly Rows As New List(Of Object())
+
+    ''' <summary>Reads the rows of the result set, before any of it is sent.</summary>
+    Public Sub ReadRows()
         While Reader.Read()
             Dim values(Reader.FieldCount - 1) As Object
             Reader.GetValues(values)
-            rows.Add(values)
+            Rows.Add(values)
         End While
+    End Sub
+
+    ''' <summary>Sends the result set read by ReadRows and returns its number of rows.</summary>
+    Public Function Write() As Long
         For i As Integer = 0 To Columns.Count - 1
-            Classify(i, rows)
+            Classify(i, Rows)
         Next
         WriteMetadata()
-        For Each values As Object() In rows
+        For Each values As Object() In Rows
             Writer.WriteByte(&HD1)
             For i As Integer = 0 To values.Length - 1
                 WriteValue(i, values(i))
             Next
         Next
-        Return rows.Count
+        Return Rows.Count
     End Function
 
     Private Sub Classify(i As Integer, rows As List(Of Object()))

@@ -361,8 +361,12 @@ Public Class TdsSession
             Using reader As NpgsqlDataReader = command.ExecuteReader(behavior)
                 Do
                     If reader.FieldCount > 0 Then
-                        Dim rows As Long = New ResultWriter(Writer, reader, NoBrowseTable).Write()
+                        ' Messages go first, as SQL Server sends them when they are raised: SqlClient
+                        ' drops those that arrive while it closes a reader.
+                        Dim result As New ResultWriter(Writer, reader, NoBrowseTable)
+                        result.ReadRows()
                         SendNotices()
+                        Dim rows As Long = result.Write()
                         Writer.WriteDone(doneToken, TdsWriter.DONE_MORE Or TdsWriter.DONE_COUNT, rows)
                     Else
                         SendNotices()
