@@ -34,6 +34,6 @@ if ! (exec 3<>/dev/tcp/127.0.0.1/14330) 2>/dev/null; then
 fi
 
 if ! (exec 3<>/dev/tcp/127.0.0.1/2525) 2>/dev/null; then
-  nohup /usr/bin/python3 -m aiosmtpd -n -l 127.0.0.1:2525 >"$log/smtp.log" 2>&1 &
+  nohup /usr/bin/python3 -u -m aiosmtpd -n -l 127.0.0.1:2525 >"$log/smtp.log" 2>&1 &
   for i in $(seq 30); do (exec 3<>/dev/tcp/127.0.0.1/2525) 2>/dev/null && break; sleep 1; done
 fi
