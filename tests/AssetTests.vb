@@ -57,9 +57,7 @@ Public Class AssetTests
         Dim application As frmAplikacja = main.MdiChildren.OfType(Of frmAplikacja).Single
         application.txtNumber.Text = "S2"
         application.btSearch.PerformClick()
-        Dim rows As DataRowCollection = CType(application.grdPernamentAssets.DataSource, DataView).Table.Rows
-        Assert.Equal(1, rows.Count)
-        Assert.Equal("S2", rows(0)("klrst"))
+        Assert.Equal({"S2"}, application.grdPernamentAssets.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(1).Value)))
     End Sub
 
 End Class

@@ -18,10 +18,6 @@ Public Module Database
         If CInt(Scalar("Select count(*) From TOkresyBilansowe Where rok = @p0", TestYear)) = 0 Then
             Scalar("Exec EST_UtworzOkresBilansowy @p0, 1", TestYear)
         End If
-        If CInt(Scalar("Select count(*) From TKlasyfikatory k Join TOkresyBilansowe b On b.id_okres_bilansowy = k.id_okres_bilansowy Where rok = @p0", TestYear)) = 0 Then
-            Scalar("Insert Into TKlasyfikatory (id_okres_bilansowy, id_grupa_klasyfikatorow, symbol_klasyfikatora, nazwa_klasyfikatora) " &
-                   "Select id_okres_bilansowy, 1, 'L', 'Liniowa' From TOkresyBilansowe Where rok = @p0", TestYear)
-        End If
     End Sub
 
     ''' <summary>

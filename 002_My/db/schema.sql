@@ -173,7 +173,8 @@ create table TKonfiguracja (
     ukryty char(1)
 );
 
--- Creates balance year rok with its months: 0 is the opening balance, 1-12 the calendar months.
+-- Creates balance year rok with its months (0 is the opening balance, 1-12 the calendar months)
+-- and its amortization types (classifier group 1, which no form edits).
 create function EST_UtworzOkresBilansowy(p_rok integer, p_z_miesiacami integer) returns void as $$
 declare
     v_id integer;
@@ -189,5 +190,7 @@ begin
             insert into TOkresy (id_okres_bilansowy, nazwa_okresu, miesiac, zamkniety) values (v_id, v_nazwy[m + 1], m, 0);
         end loop;
     end if;
+    insert into TKlasyfikatory (id_okres_bilansowy, id_grupa_klasyfikatorow, symbol_klasyfikatora, nazwa_klasyfikatora)
+    values (v_id, 1, 'L', 'Liniowa'), (v_id, 1, 'D', 'Degresywna'), (v_id, 1, 'J', 'Jednorazowa');
 end;
 $$ language plpgsql;

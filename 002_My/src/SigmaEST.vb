@@ -48,6 +48,16 @@ Module SigmaEST
         Return SystemConfig
     End Function
 
+    ''' <summary>
+    ''' Runs refill with the grid unbound and binds it to source again: under Mono a bound grid
+    ''' misses the rows that a data adapter fills into its list.
+    ''' </summary>
+    Public Sub RefillGrid(ByVal grid As DataGridView, ByVal source As Object, ByVal refill As Action)
+        grid.DataSource = Nothing
+        refill()
+        grid.DataSource = source
+    End Sub
+
     Public Sub ExceptionHandling(ByVal ex As Exception)
         MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
     End Sub

@@ -273,7 +273,7 @@ Partial Public Class frmAplikacja
             Dim place As Integer = CInt(cmbPlace.SelectedValue)
             ' Only this call runs the filtered query. Changing a combo box alone updates just its
             ' tooltip.
-            DAOPermanentAssets.Reload(balancePeriod, number, permanentAssetType, responsiblePerson, destination, usage, owner, place)
+            RefillGrid(grdPernamentAssets, PermanentAssetsView, Sub() DAOPermanentAssets.Reload(balancePeriod, number, permanentAssetType, responsiblePerson, destination, usage, owner, place))
         Catch exc As Exception
             ' Any failure while reading the filters or searching is passed to the shared handler
             ' instead of escaping the click event.
@@ -431,7 +431,7 @@ Partial Public Class frmAplikacja
         NavigationController.ShowFormAfterDblClick(encoding, Symbol)
         ' Asset data is refreshed after a module is opened from the tree, since that module can
         ' change it.
-        DAOPermanentAssets.RefreshDataSet()
+        RefillGrid(grdPernamentAssets, PermanentAssetsView, AddressOf DAOPermanentAssets.RefreshDataSet)
 
     End Sub
 
@@ -463,6 +463,12 @@ Partial Public Class frmAplikacja
         ' Keep the row index from before the dialog opens, so BackToTheRecord returns to that row
         ' even if currentRowId changes while the dialog is shown.
         currentRowIdCopy = Me.currentRowId
+        ' The details form saves through the DAO of this grid, which refills its list.
+        RefillGrid(grdPernamentAssets, PermanentAssetsView, Sub() ShowDetailsForm(isCreation))
+        BackToTheRecord()
+
+    End Sub
+    Private Sub ShowDetailsForm(ByVal isCreation As Boolean)
         ' Three cases: no details form yet, so create one; a hidden form that is not disposed, so
         ' reuse it; or a disposed form, so create a new one. Creation uses the period-only
         ' constructor, and editing passes the current asset id.
@@ -495,7 +501,6 @@ Partial Public Class frmAplikacja
             End If
 
         End If
-        BackToTheRecord()
 
     End Sub
     Private Sub BackToTheRecord()
@@ -549,10 +554,12 @@ Partial Public Class frmAplikacja
         If currentPernamentAssetsId > 0 Then
             Dim msg As MsgBoxResult = MsgBox("Czy chcesz trwale usunąć zaznaczony środek trwały ?", MsgBoxStyle.OkCancel, "Sigma Ewidencja Środków Trwałych")
             If msg = MsgBoxResult.Ok Then
-                DAOPermanentAssets.Delete(currentPernamentAssetsId)
                 ' The data set is reloaded after deleting so the grid no longer lists the removed
                 ' asset.
-                DAOPermanentAssets.RefreshDataSet()
+                RefillGrid(grdPernamentAssets, PermanentAssetsView, Sub()
+                                                                        DAOPermanentAssets.Delete(currentPernamentAssetsId)
+                                                                        DAOPermanentAssets.RefreshDataSet()
+                                                                    End Sub)
             End If
         End If
     End Sub

@@ -21,12 +21,8 @@ Public Class frmParametry
             'Add Datasource
             .ColumnHeadersDefaultCellStyle.BackColor = Drawing.Color.CornflowerBlue
 
-            .DataSource = DAO.GetDataTable
-
             'Now we have something to show, let's make some bound columns
             .AutoGenerateColumns = False
-            ' Assigning DataSource while AutoGenerateColumns was still on created a column per
-            ' field, so these are removed before the explicit columns are added.
             .Columns.Clear()
 
             Dim clmName As New DataGridViewTextBoxColumn
@@ -86,6 +82,8 @@ Public Class frmParametry
 
             'Add columns to grid view
             grdParametry.Columns.AddRange(New DataGridViewColumn() {clmName, clmFunctionality, clmType, clmValueString, clmValueDate, clmValueNumeric})
+            ' Bound once all columns exist: RowEnter reads cells 2 to 5 of the row entered.
+            .DataSource = DAO.GetDataTable
 
         End With
 

@@ -29,7 +29,7 @@ Public Class frmSlownikSrodkaTrwalego
     End Function
 
     Private Sub ShowRowsOfCurrentDictionary()
-        DAODictionary.RefreshRowDictionary(CurrentDictionaryId())
+        RefillGrid(grdRows, DAODictionary.GetRowDictionaryDT, Sub() DAODictionary.RefreshRowDictionary(CurrentDictionaryId()))
         grdRows.Enabled = CurrentDictionaryId() <> -1
     End Sub
 
@@ -46,7 +46,7 @@ Public Class frmSlownikSrodkaTrwalego
             DAODictionary.SaveDictionaryChanges()
             Dim id As Integer = CurrentDictionaryId()
             If id <> -1 Then DAODictionary.SaveRowDictionaryChanges(id)
-            DAODictionary.RefreshDictionary()
+            RefillGrid(grdDictionaries, DAODictionary.GetDictionaryDT, AddressOf DAODictionary.RefreshDictionary)
             ShowRowsOfCurrentDictionary()
         Catch ex As Exception
             SigmaEST.ExceptionHandling(ex)

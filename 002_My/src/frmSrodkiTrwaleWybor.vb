@@ -127,7 +127,7 @@ Partial Public Class frmSrodkiTrwaleWybor
 #Region "Form actions"
 
     Private Sub tsbCreate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbCreate.Click
-        ShowEventForm(True)
+        RefillGrid(grdPernamentAssets, PermanentAssetsView, Sub() ShowEventForm(True))
     End Sub
 #End Region
 
@@ -326,9 +326,7 @@ Partial Public Class frmSrodkiTrwaleWybor
             UsageId = CType(cmbUsages.SelectedValue, Integer)
             OwnerTypeId = CType(cmbOwnerType.SelectedValue, Integer)
             UsagePlaceId = CType(cmbPlace.SelectedValue, Integer)
-            ' The grid is not rebound here. New results appear only through the table behind
-            ' PermanentAssetsView.
-            DAOPermanentAssets.Reload(year, sName, AmortizationTypeId, ResponsiblePersonsId, DestinationId, UsageId, OwnerTypeId, UsagePlaceId)
+            RefillGrid(grdPernamentAssets, PermanentAssetsView, Sub() DAOPermanentAssets.Reload(year, sName, AmortizationTypeId, ResponsiblePersonsId, DestinationId, UsageId, OwnerTypeId, UsagePlaceId))
         Catch ex As Exception
             ' On failure the grid keeps the previous results.
             SigmaEST.ExceptionHandling(ex)
@@ -405,7 +403,7 @@ Partial Public Class frmSrodkiTrwaleWybor
     Private Sub tsbEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbEdit.Click
         ' -1 means no asset is known yet: nothing was preselected and no row has been entered.
         If currentPernamentAssetsId <> -1 Then
-            ShowEventForm(False)
+            RefillGrid(grdPernamentAssets, PermanentAssetsView, Sub() ShowEventForm(False))
         End If
     End Sub
 

@@ -100,7 +100,7 @@ Public Class frmTransakcje
 
     Private Sub btFilter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btFilter.Click
         Dim type As Integer = If(Mode = 0, BOTypeId, CInt(cmbType.SelectedValue))
-        DAOTransactions.Reload(Year, type, NumberOrAll(txtNumber.Text), txtKlrst.Text, NumberOrAll(txtInventoryNumber.Text), CInt(cmbMonth.SelectedValue))
+        RefillGrid(grdTransactions, DAOTransactions.GetDataTable, Sub() DAOTransactions.Reload(Year, type, NumberOrAll(txtNumber.Text), txtKlrst.Text, NumberOrAll(txtInventoryNumber.Text), CInt(cmbMonth.SelectedValue)))
     End Sub
 
     ''' <summary>
@@ -158,13 +158,13 @@ Public Class frmTransakcje
         If row.RowState = DataRowState.Added Then
             row.Delete()
         Else
-            DAOTransactions.Delete(CInt(row("id_transakcja")))
+            RefillGrid(grdTransactions, DAOTransactions.GetDataTable, Sub() DAOTransactions.Delete(CInt(row("id_transakcja"))))
         End If
     End Sub
 
     Private Sub tsbSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbSave.Click
         grdTransactions.EndEdit()
-        If DAOTransactions.SaveChanges(BalancePeriodId) Then DAOTransactions.RefreshDataSet()
+        If DAOTransactions.SaveChanges(BalancePeriodId) Then RefillGrid(grdTransactions, DAOTransactions.GetDataTable, AddressOf DAOTransactions.RefreshDataSet)
     End Sub
 
     ''' <summary>Exports the documents selected in the grid, those already saved.</summary>
@@ -184,7 +184,7 @@ Public Class frmTransakcje
     Private Sub tsbImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbImport.Click
         Call New XmlManager(MainAppWin).LoadXml()
         DAOPermanentAssets.RefreshDataSet()
-        DAOTransactions.RefreshDataSet()
+        RefillGrid(grdTransactions, DAOTransactions.GetDataTable, AddressOf DAOTransactions.RefreshDataSet)
     End Sub
 
     Private Sub tsbClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbClose.Click

@@ -1,0 +1,135 @@
+''' <summary>The menus, the shortcut bar and the modules they open, each saving what it shows.</summary>
+Public Class ModuleTests
+
+    <Fact>
+    Public Sub MenusOpenTheirModulesWithoutErrors()
+        Dim main As WinSigmaEST = Database.MainWindow()
+        Dim errors As New List(Of String)
+        Dim onError As Threading.ThreadExceptionEventHandler = Sub(s, e) errors.Add(e.Exception.ToString)
+        AddHandler Application.ThreadException, onError
+        Using boxes As New Ui.MessageBoxes
+            Assert.True(Ui.Opens(Of frmKonta)(AddressOf main.miAccounts.PerformClick), "frmKonta")
+            Assert.True(Ui.Opens(Of frmKlasyfikatory)(AddressOf main.miClassificators.PerformClick), "frmKlasyfikatory")
+            Assert.True(Ui.Opens(Of frmTransakcje)(AddressOf main.menuItemTransactions.PerformClick), "frmTransakcje")
+            Assert.True(Ui.Opens(Of frmTransakcje)(AddressOf main.ShowBilanceForm), "frmTransakcje")
+            Assert.True(Ui.Opens(Of SigmaReports.frmRaporty)(AddressOf main.menuItemReports.PerformClick), "frmRaporty")
+            Assert.True(Ui.Opens(Of frmZdarzenia)(AddressOf main.miEvents.PerformClick), "frmZdarzenia")
+            Assert.True(Ui.Opens(Of frmParametry)(AddressOf main.menuItemSystemParameters.PerformClick), "frmParametry")
+            Assert.True(Ui.Opens(Of frmKonfiguracja)(AddressOf main.ĄczenieZBazaDanychToolStripMenuItem.PerformClick), "frmKonfiguracja")
+            Assert.True(Ui.Opens(Of frmkonfiguracja2)(AddressOf main.KonfiguracjaAplikacjiToolStripMenuItem.PerformClick), "frmkonfiguracja2")
+            Assert.True(Ui.Opens(Of frmBackup)(AddressOf main.BackupBazyDanychToolStripMenuItem.PerformClick), "frmBackup")
+            Assert.True(Ui.Opens(Of frmPrzeniesienieBo)(AddressOf main.UstawToolStripMenuItem.PerformClick), "frmPrzeniesienieBo")
+            Assert.True(Ui.Opens(Of frmZamkniecieMiesiaca)(AddressOf main.NaliczenieOrazToolStripMenuItem.PerformClick), "frmZamkniecieMiesiaca")
+            Assert.True(Ui.Opens(Of frmAbout)(AddressOf main.miAbout.PerformClick), "frmAbout")
+            Assert.True(Ui.Opens(Of frmSlowniki)(AddressOf main.ShowDictionariesForm), "frmSlowniki")
+            Assert.True(Ui.Opens(Of frmUwagi)(AddressOf main.ShowNotices), "frmUwagi")
+            Assert.True(Ui.Opens(Of frmSlownikSrodkaTrwalego)(AddressOf main.ShowPermanentAssetsDicForm), "frmSlownikSrodkaTrwalego")
+            Assert.Empty(boxes.Texts)
+        End Using
+        RemoveHandler Application.ThreadException, onError
+        Assert.Empty(errors)
+    End Sub
+
+    <Fact>
+    Public Sub ViewTogglesHideAndShowTheBarsAndTheShortcutBar()
+        Dim main As WinSigmaEST = Database.MainWindow()
+        main.ToolBarToolStripMenuItem.PerformClick()
+        Assert.False(main.ToolStrip.Visible)
+        main.ToolBarToolStripMenuItem.PerformClick()
+        Assert.True(main.ToolStrip.Visible)
+        main.StatusBarToolStripMenuItem.PerformClick()
+        Assert.False(main.StatusStrip.Visible)
+        main.StatusBarToolStripMenuItem.PerformClick()
+
+        Ui.OnForm(Of frmOkresBilansowy)(Sub(f) f.Close())
+        main.ShortcatBelt.PerformClick()
+        Dim bar As frmPasekSkrotow = main.MdiChildren.OfType(Of frmPasekSkrotow).Single
+        Assert.True(Ui.Opens(Of frmKonta)(AddressOf bar.btAccount.PerformClick), "frmKonta")
+        main.ShortcatBelt.PerformClick()
+        Assert.False(bar.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub AccountsAndClassifiersAreSaved()
+        Dim main As WinSigmaEST = Database.MainWindow()
+        Ui.OnForm(Of frmKonta)(Sub(f)
+                                   Dim account As DataRow = CType(f.grdAccount.DataSource, DataTable).NewRow
+                                   account("konto") = "011"
+                                   account("nazwa_konta") = "Środki trwałe"
+                                   CType(f.grdAccount.DataSource, DataTable).Rows.Add(account)
+                                   f.btSave.PerformClick()
+                               End Sub)
+        main.ShowAccountForm()
+        Assert.Equal("Środki trwałe", Database.Scalar("Select k.nazwa_konta From TKonta k Join TOkresyBilansowe b On b.id_okres_bilansowy = k.id_okres_bilansowy Where b.rok = @p0 And k.konto = '011'", Database.TestYear))
+
+        Ui.OnForm(Of frmKlasyfikatory)(Sub(f)
+                                           Dim place As DataRow = CType(f.grdUsagePlace.DataSource, DataTable).NewRow
+                                           place("symbol_klasyfikatora") = "M1"
+                                           place("nazwa_klasyfikatora") = "Biuro"
+                                           CType(f.grdUsagePlace.DataSource, DataTable).Rows.Add(place)
+                                           f.btSave.PerformClick()
+                                       End Sub)
+        main.ShowClassificatorsForm()
+        Assert.Equal(6, CInt(Database.Scalar("Select id_grupa_klasyfikatorow From TKlasyfikatory Where symbol_klasyfikatora = 'M1'")))
+    End Sub
+
+    <Fact>
+    Public Sub ApplicationConfigurationAndAssetDictionariesAreSaved()
+        Dim main As WinSigmaEST = Database.MainWindow()
+        Ui.OnForm(Of frmkonfiguracja2)(Sub(f)
+                                           f.DataSetWspolne.TKonfiguracja.FindByklucz("Export\Import do XML").wartosc = "/tmp"
+                                           Ui.AnswerMessageBox(DialogResult.Yes)
+                                           f.Close()
+                                       End Sub)
+        main.KonfiguracjaAplikacjiToolStripMenuItem.PerformClick()
+        Assert.Equal("/tmp", Database.Scalar("Select wartosc From TKonfiguracja Where klucz = @p0", "Export\Import do XML"))
+
+        Ui.OnForm(Of frmSlownikSrodkaTrwalego)(Sub(f)
+                                                   Dim dictionaries As DataTable = CType(f.grdDictionaries.DataSource, DataTable)
+                                                   Dim dictionary As DataRow = dictionaries.NewRow()
+                                                   dictionary("nazwa") = "Kolor"
+                                                   dictionaries.Rows.Add(dictionary)
+                                                   f.btSave.PerformClick()
+                                                   Dim entries As DataTable = CType(f.grdRows.DataSource, DataTable)
+                                                   Dim entry As DataRow = entries.NewRow()
+                                                   entry("nazwa") = "Czerwony"
+                                                   entries.Rows.Add(entry)
+                                                   f.btSave.PerformClick()
+                                                   f.Close()
+                                               End Sub)
+        main.ShowPermanentAssetsDicForm()
+        Assert.Equal("Kolor", Database.Scalar("Select s.nazwa From TSlowniki s Join TSlownikiWiersze w On w.id_slownik = s.id_slownik Where w.nazwa = 'Czerwony'"))
+    End Sub
+
+    <Fact>
+    Public Sub AssetWithDocumentsIsNotDeletedAndTheNavigatorMovesThroughTheList()
+        Dim main As WinSigmaEST = Database.MainWindow()
+        Dim assetId As Integer = Database.AddAsset("N", 1)
+        Database.AddAsset("N", 2)
+        Database.Scalar("Insert Into TTransakcje (id_okres_bilansowy, id_okres, id_srodek_trwaly, id_rodzaj_transakcji, numer_transakcji) " &
+                        "Select id_okres_bilansowy, (Select min(id_okres) From TOkresy o Where o.id_okres_bilansowy = s.id_okres_bilansowy), id_srodek_trwaly, 1, 99 From TSrodkiTrwale s Where id_srodek_trwaly = @p0", assetId)
+        Dim dao As New PermanentAssetsDAO
+        dao.InitDAO(Database.TestYear)
+        Using boxes As New Ui.MessageBoxes
+            dao.Delete(assetId)
+            Assert.Single(boxes.Texts)
+        End Using
+        Assert.Equal(1, CInt(Database.Scalar("Select count(*) From TSrodkiTrwale Where id_srodek_trwaly = @p0", assetId)))
+
+        Dim application As frmAplikacja = main.MdiChildren.OfType(Of frmAplikacja).Single
+        application.txtNumber.Text = "N"
+        application.btSearch.PerformClick()
+        Dim grid As DataGridView = application.grdPernamentAssets
+        Assert.Equal({"N1", "N2"}, grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(1).Value) & CStr(r.Cells(2).Value)))
+        grid.CurrentCell = grid.Rows(0).Cells(1)
+        application.BindingNavigatorMoveNextItem.PerformClick()
+        Assert.Equal(1, grid.CurrentCell.RowIndex)
+        application.BindingNavigatorMovePreviousItem.PerformClick()
+        Assert.Equal(0, grid.CurrentCell.RowIndex)
+        application.BindingNavigatorMoveLastItem.PerformClick()
+        Assert.Equal(1, grid.CurrentCell.RowIndex)
+        application.BindingNavigatorMoveFirstItem.PerformClick()
+        Assert.Equal(0, grid.CurrentCell.RowIndex)
+    End Sub
+
+End Class
