@@ -62,6 +62,20 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub PrintButtonShowsTheSelectedAssetsCardWithoutAsking()
+        Dim main As WinSigmaEST = Database.MainWindow()
+        Database.AddAsset("K", 3)
+        Dim application As frmAplikacja = main.MdiChildren.OfType(Of frmAplikacja).Single
+        application.txtNumber.Text = "K"
+        application.btSearch.PerformClick()
+        application.grdPernamentAssets.CurrentCell = application.grdPernamentAssets.Rows(0).Cells(3)
+        application.tsBtnPrint.PerformClick()
+        Dim card As frmPodgladRaportu = System.Windows.Forms.Application.OpenForms.OfType(Of frmPodgladRaportu).Single
+        Assert.Contains("Środek K3", card.viewer.ReportText)
+        card.Close()
+    End Sub
+
+    <Fact>
     Public Sub CancelOnTheFirstAskClosesThePreview()
         Database.Connect()
         Dim report As New SigmaReport("Local", "Karta", CardPath, SigmaEST.GetSqlConnection())
