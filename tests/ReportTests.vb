@@ -70,7 +70,7 @@ Public Class ReportTests
         application.btSearch.PerformClick()
         application.grdPernamentAssets.CurrentCell = application.grdPernamentAssets.Rows(0).Cells(3)
         application.tsBtnPrint.PerformClick()
-        Dim card As frmPodgladRaportu = System.Windows.Forms.Application.OpenForms.OfType(Of frmPodgladRaportu).Single
+        Dim card As frmPodgladRaportu = System.Windows.Forms.Application.OpenForms.OfType(Of frmPodgladRaportu).Single(Function(f) f.Visible)
         Assert.Contains("Środek K3", card.viewer.ReportText)
         card.Close()
     End Sub

@@ -83,7 +83,7 @@ Public Class TransactionTests
 
         Dim events As New frmZdarzenia
         events.Show()
-        Assert.Contains(CType(events.grdEvents.DataSource, DataTable).Rows.Cast(Of DataRow), Function(r) CInt(r("id_srodek_trwaly")) = assetId)
+        Assert.Contains(events.grdEvents.Rows.Cast(Of DataGridViewRow), Function(r) CStr(r.Cells(4).FormattedValue) = "Środek X1" AndAlso CStr(r.Cells(1).FormattedValue) = "Przyjęcie środka trwałego")
         events.Close()
     End Sub
 
