@@ -132,4 +132,31 @@ Public Class ModuleTests
         Assert.Equal(0, grid.CurrentCell.RowIndex)
     End Sub
 
+    <Fact>
+    Public Sub DatabaseConnectionsAreAddedDeletedAndTheChosenOneIsSaved()
+        Dim main As WinSigmaEST = Database.MainWindow()
+        Dim counts As New List(Of Integer)
+        Ui.OnForm(Of frmKonfiguracja)(Sub(f)
+                                          f.BtnAdd.PerformClick()
+                                          f.tbServer.Text = "127.0.0.1,14331"
+                                          f.tbDataBase.Text = "archiwum"
+                                          f.BtnAdd.PerformClick()
+                                          counts.Add(f.lbDataBaseList.Items.Count)
+                                          f.lbDataBaseList.SelectedIndex = 1
+                                          f.btnDel.PerformClick()
+                                          counts.Add(f.lbDataBaseList.Items.Count)
+                                          f.lbDataBaseList.SelectedIndex = 0
+                                          Ui.OnForm(Of frmOkresBilansowy)(Sub(period)
+                                                                              period.cmbBalancePeriods.SelectedValue = Database.TestYear
+                                                                              period.btSet.PerformClick()
+                                                                          End Sub)
+                                          f.btnWybierz.PerformClick()
+                                      End Sub)
+        main.ĄczenieZBazaDanychToolStripMenuItem.PerformClick()
+        Assert.Equal({2, 1}, counts)
+        Assert.Equal(1, New ConfigXML("winsrtcnf.xml").GetSections("database").Count)
+        Assert.Equal(ConnectionState.Open, SigmaEST.GetSqlConnection().State)
+        Assert.Equal(Database.TestYear, main.GetBalancePeriod)
+    End Sub
+
 End Class
