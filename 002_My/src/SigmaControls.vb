@@ -3,9 +3,19 @@ Imports System.ComponentModel
 Namespace WinSRT.Sigma
 
     ''' <summary>
-    ''' Input controls of the forms: each takes its myColorEnter back colour on entering and
-    ''' myColorLeave on leaving.
+    ''' The input controls of the forms take their myColorEnter back colour on entering and
+    ''' myColorLeave on leaving; text boxes with myAutoSelect select their whole text on entering.
     ''' </summary>
+    Friend Module FocusColors
+        Public Sub Attach(ByVal control As Control, ByVal enterColor As Func(Of Color), ByVal leaveColor As Func(Of Color), Optional ByVal autoSelect As Func(Of Boolean) = Nothing)
+            AddHandler control.Enter, Sub()
+                                          control.BackColor = enterColor()
+                                          If autoSelect IsNot Nothing AndAlso autoSelect() Then CType(control, TextBoxBase).SelectAll()
+                                      End Sub
+            AddHandler control.Leave, Sub() control.BackColor = leaveColor()
+        End Sub
+    End Module
+
     Public Class myComboBox
         Inherits ComboBox
 
@@ -14,20 +24,10 @@ Namespace WinSRT.Sigma
 
         Public Sub New(ByVal container As IContainer)
             container.Add(Me)
-        End Sub
-
-        Protected Overrides Sub OnEnter(ByVal e As EventArgs)
-            BackColor = myColorEnter
-            MyBase.OnEnter(e)
-        End Sub
-
-        Protected Overrides Sub OnLeave(ByVal e As EventArgs)
-            BackColor = myColorLeave
-            MyBase.OnLeave(e)
+            Attach(Me, Function() myColorEnter, Function() myColorLeave)
         End Sub
     End Class
 
-    ''' <summary>A text box that selects its whole text on entering when myAutoSelect is set.</summary>
     Public Class myStringBox
         Inherits TextBox
 
@@ -37,17 +37,7 @@ Namespace WinSRT.Sigma
 
         Public Sub New(ByVal container As IContainer)
             container.Add(Me)
-        End Sub
-
-        Protected Overrides Sub OnEnter(ByVal e As EventArgs)
-            BackColor = myColorEnter
-            If myAutoSelect Then SelectAll()
-            MyBase.OnEnter(e)
-        End Sub
-
-        Protected Overrides Sub OnLeave(ByVal e As EventArgs)
-            BackColor = myColorLeave
-            MyBase.OnLeave(e)
+            Attach(Me, Function() myColorEnter, Function() myColorLeave, Function() myAutoSelect)
         End Sub
     End Class
 
@@ -74,6 +64,7 @@ Namespace WinSRT.Sigma
 
         Public Sub New(ByVal container As IContainer)
             container.Add(Me)
+            Attach(Me, Function() myColorEnter, Function() myColorLeave, Function() myAutoSelect)
         End Sub
 
         Public Property myValue As Decimal
@@ -86,17 +77,6 @@ Namespace WinSRT.Sigma
                 Text = Math.Round(value, myMaxLengthDecimal).ToString("F" & myMaxLengthDecimal)
             End Set
         End Property
-
-        Protected Overrides Sub OnEnter(ByVal e As EventArgs)
-            BackColor = myColorEnter
-            If myAutoSelect Then SelectAll()
-            MyBase.OnEnter(e)
-        End Sub
-
-        Protected Overrides Sub OnLeave(ByVal e As EventArgs)
-            BackColor = myColorLeave
-            MyBase.OnLeave(e)
-        End Sub
     End Class
 
     Public Class myDataTimePicker
@@ -107,16 +87,7 @@ Namespace WinSRT.Sigma
 
         Public Sub New(ByVal container As IContainer)
             container.Add(Me)
-        End Sub
-
-        Protected Overrides Sub OnEnter(ByVal e As EventArgs)
-            BackColor = myColorEnter
-            MyBase.OnEnter(e)
-        End Sub
-
-        Protected Overrides Sub OnLeave(ByVal e As EventArgs)
-            BackColor = myColorLeave
-            MyBase.OnLeave(e)
+            Attach(Me, Function() myColorEnter, Function() myColorLeave)
         End Sub
     End Class
 
