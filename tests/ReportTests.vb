@@ -43,7 +43,7 @@ Public Class ReportTests
     Public Sub PreviewFillsTheViewerWithTheRowsOfEachQuery()
         Database.Connect()
         Dim assetId As Integer = Database.AddAsset("R", 7)
-        Dim parameters As New List(Of ReportParameter) From {New ReportParameter("id_srodek_trwaly", assetId.ToString), New ReportParameter("rok", Database.TestYear.ToString)}
+        Dim parameters As New Dictionary(Of String, Object) From {{"id_srodek_trwaly", assetId}, {"rok", Database.TestYear}}
         Dim preview As New frmPodgladRaportu(CardPath, SigmaEST.GetSqlConnection(), parameters)
         preview.Show()
         Dim asset As DataTable = CType(preview.viewer.LocalReport.DataSources(0).Value, DataTable)
@@ -89,10 +89,12 @@ Public Class ReportTests
 
     <Fact>
     Public Sub ReportListShowsTheAssetCardAndTheExampleConfigurationsThreeKinds()
-        Dim folder As New frmRaporty(SigmaEST.GetPathToReports(), Nothing)
-        folder.Show()
-        Assert.Contains("Karta środka Trwałego.rdl", folder.tvReports.Nodes("L").Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
-        folder.Close()
+        Dim folders As New frmRaporty(SigmaEST.GetPathToReports(), SigmaEST.GetPathToReports(), Nothing)
+        folders.Show()
+        For Each kind As String In {"L", "O"}
+            Assert.Contains("Karta środka Trwałego.rdl", folders.tvReports.Nodes(kind).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+        Next
+        folders.Close()
 
         Dim configured As New frmRaporty(IO.Path.GetFullPath("..\..\..\..\001_SigmaReports\example\reports.xml"), Nothing, Nothing, Nothing)
         configured.Show()
