@@ -26,6 +26,8 @@ Public Class TransactionTests
         Dim type As Object = form.cmbType.SelectedValue
         Assert.Equal(2, CInt(Database.Scalar("Select count(*) From TTransakcje Where id_srodek_trwaly = @p0 And id_rodzaj_transakcji = @p1", assetId, type)))
         Dim numbers As Integer() = Documents(form, assetId).Select(Function(r) CInt(r("numer_transakcji"))).ToArray
+        Assert.Equal(Database.Scalar("select dbo.EST_miesiace_nazwy(@p0,@p1) as miesiac", Database.TestYear, 0),
+                     Database.Scalar("Select min(o.nazwa_okresu) From TTransakcje t Join TOkresy o On o.id_okres = t.id_okres Where t.id_srodek_trwaly = @p0", assetId))
         Assert.Equal(numbers(0) + 1, numbers(1))
 
         form.txtNumber.Text = numbers(1).ToString

@@ -33,11 +33,10 @@ Public Class frmTransakcje
         If Mode = 0 Then
             BOTypeId = CInt(DAOTransactionTypes.GetDataTable.Rows(0)("id_rodzaj_transakcji"))
             DAOPeriods.InitDAO(Year, 0)
-            DAOOpenPeriods.InitDAO(Year, 0)
         Else
             DAOPeriods.InitDAOWithOutBO(Year)
-            DAOOpenPeriods.InitDAOWithoutClosedMonths(Year)
         End If
+        DAOOpenPeriods.InitDAOWithoutClosedMonths(Year)
         DAOTransactions.InitDAOFilter(Year, BOTypeId)
         DAOPermanentAssets.InitDAO(Year)
 
@@ -129,11 +128,12 @@ Public Class frmTransakcje
         If typeId = -1 Then typeId = CInt(DAOTransactionTypes.GetDataTable.Rows(0)("id_rodzaj_transakcji"))
         Dim periodId As Integer = CInt(cmbMonth.SelectedValue)
         If periodId = -1 Then
-            If DAOOpenPeriods.GetDataTable.Rows.Count = 0 Then
+            Dim openMonths As DataRow() = DAOOpenPeriods.GetDataTable.Select(If(Mode = 0, "miesiac = 0", "miesiac > 0"), "miesiac")
+            If openMonths.Length = 0 Then
                 MsgBox("Brak otwartego miesiąca w okresie bilansowym.", MsgBoxStyle.Exclamation, TITLE)
                 Return
             End If
-            periodId = CInt(DAOOpenPeriods.GetDataTable.Rows(0)("id_okres"))
+            periodId = CInt(openMonths(0)("id_okres"))
         End If
 
         Dim table As DataTable = DAOTransactions.GetDataTable
