@@ -80,7 +80,7 @@ Public Class TransactionTests
         dao.InitDAO(2040)
         Dim imported As DataTable = dao.GetDataTable
         Assert.Equal(2, imported.Rows.Count)
-        Assert.Equal("X", Database.Scalar("Select klrst From TSrodkiTrwale Where id_srodek_trwaly = @p0", imported.Rows(0)("id_srodek_trwaly")))
+        Assert.Equal("X Środek X1", Database.Scalar("Select klrst || ' ' || nazwa From TSrodkiTrwale Where id_srodek_trwaly = @p0", imported.Rows(0)("id_srodek_trwaly")))
         Assert.Equal(3, CInt(Database.Scalar("Select miesiac From TOkresy Where id_okres = @p0", imported.Rows(0)("id_okres"))))
 
         Dim events As New frmZdarzenia

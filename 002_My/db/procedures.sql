@@ -176,9 +176,10 @@ create function EST_ExportujXML(p_lista varchar) returns text as $$
     where t.id_transakcja = any (string_to_array(p_lista, ',')::integer[]);
 $$ language sql;
 
--- The value of attribute p_nazwa of an exported document.
+-- The value of attribute p_nazwa of an exported document (xpath gives it XML-escaped).
 create function EST_atrybut(p_dokument xml, p_nazwa text) returns text as $$
-    select (xpath('/dokument/@' || p_nazwa, p_dokument))[1]::text;
+    select replace(replace(replace(replace(replace((xpath('/dokument/@' || p_nazwa, p_dokument))[1]::text,
+        '&lt;', '<'), '&gt;', '>'), '&quot;', '"'), '&apos;', ''''), '&amp;', '&');
 $$ language sql;
 
 -- Adds the documents of such an XML text to year p_rok, the asset found by klrst and inventory
