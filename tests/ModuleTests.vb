@@ -74,7 +74,7 @@ Public Class ModuleTests
     End Sub
 
     <Fact>
-    Public Sub ApplicationConfigurationAndAssetDictionariesAreSaved()
+    Public Sub ConfigurationParametersAndDictionariesAreSaved()
         Dim main As WinSigmaEST = Database.MainWindow()
         Ui.OnForm(Of frmkonfiguracja2)(Sub(f)
                                            f.DataSetWspolne.TKonfiguracja.FindByklucz("Export\Import do XML").wartosc = "/tmp"
@@ -99,6 +99,23 @@ Public Class ModuleTests
                                                End Sub)
         main.ShowPermanentAssetsDicForm()
         Assert.Equal("Kolor", Database.Scalar("Select s.nazwa From TSlowniki s Join TSlownikiWiersze w On w.id_slownik = s.id_slownik Where w.nazwa = 'Czerwony'"))
+
+        Dim parameters As New frmParametry
+        parameters.Show()
+        CType(parameters.grdParametry.DataSource, DataTable).Select("nazwa = 'Nazwa'").Single()("wartosc_s") = "Sigma Warszawa"
+        parameters.btnOK.PerformClick()
+        Assert.Equal("Sigma Warszawa", Database.Scalar("Select wartosc_s From TParametrySystemu Where nazwa = 'Nazwa'"))
+
+        Dim dictionaryForm As New frmSlowniki
+        dictionaryForm.Show()
+        Dim kinds As DataTable = CType(dictionaryForm.grdBrands.DataSource, DataTable)
+        Dim kind As DataRow = kinds.NewRow()
+        kind("symbol") = "B1"
+        kind("nazwa") = "Budynki"
+        kinds.Rows.Add(kind)
+        Ui.AnswerMessageBox(DialogResult.OK)
+        dictionaryForm.btSave.PerformClick()
+        Assert.Equal("Budynki", Database.Scalar("Select nazwa From TRodzaje Where symbol = 'B1'"))
     End Sub
 
     <Fact>
