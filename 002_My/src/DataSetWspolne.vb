@@ -72,25 +72,21 @@ Namespace DataSetWspolneTableAdapters
     Public Class TKonfiguracjaTableAdapter
         Inherits Component
 
+        Private Const SELECT_SQL As String = "Select klucz, wartosc, opis, ukryty From TKonfiguracja"
+
         Public Property Connection As SqlConnection
         Public Property ClearBeforeFill As Boolean = True
 
-        Private Function CreateAdapter() As SqlDataAdapter
-            Dim adapter As New SqlDataAdapter("Select klucz, wartosc, opis, ukryty From TKonfiguracja", Connection)
-            Dim builder As New SqlCommandBuilder(adapter)
-            adapter.UpdateCommand = builder.GetUpdateCommand()
-            adapter.InsertCommand = builder.GetInsertCommand()
-            adapter.DeleteCommand = builder.GetDeleteCommand()
-            Return adapter
-        End Function
-
         Public Function Fill(ByVal dataTable As DataSetWspolne.TKonfiguracjaDataTable) As Integer
             If ClearBeforeFill Then dataTable.Clear()
-            Return New SqlDataAdapter("Select klucz, wartosc, opis, ukryty From TKonfiguracja", Connection).Fill(dataTable)
+            Return New SqlDataAdapter(SELECT_SQL, Connection).Fill(dataTable)
         End Function
 
+        ''' <summary>Saves the changed rows with the commands SqlCommandBuilder makes from the select.</summary>
         Public Function Update(ByVal dataTable As DataSetWspolne.TKonfiguracjaDataTable) As Integer
-            Return CreateAdapter().Update(dataTable)
+            Dim adapter As New SqlDataAdapter(SELECT_SQL, Connection)
+            Dim builder As New SqlCommandBuilder(adapter)
+            Return adapter.Update(dataTable)
         End Function
     End Class
 
