@@ -58,6 +58,19 @@ Module SigmaEST
         grid.DataSource = source
     End Sub
 
+    ''' <summary>
+    ''' CellFormatting handler that shows the DisplayMember of a combo column's row for the value a
+    ''' cell holds: under Mono a combo cell shows the value itself.
+    ''' </summary>
+    Public Sub ShowComboDisplayMember(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs)
+        Dim column As DataGridViewComboBoxColumn = TryCast(CType(sender, DataGridView).Columns(e.ColumnIndex), DataGridViewComboBoxColumn)
+        If column Is Nothing OrElse Not TypeOf column.DataSource Is DataTable OrElse e.Value Is Nothing OrElse IsDBNull(e.Value) Then Return
+        Dim found As DataRow() = CType(column.DataSource, DataTable).Select(column.ValueMember & " = " & CInt(e.Value))
+        If found.Length = 0 Then Return
+        e.Value = found(0)(column.DisplayMember)
+        e.FormattingApplied = True
+    End Sub
+
     Public Sub ExceptionHandling(ByVal ex As Exception)
         MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
     End Sub

@@ -191,6 +191,7 @@ Partial Public Class frmAplikacja
                 .DisplayStyle = DataGridViewComboBoxDisplayStyle.Nothing
             End With
             grdPernamentAssets.Columns.Add(usagePlaceCol)
+            AddHandler grdPernamentAssets.CellFormatting, AddressOf SigmaEST.ShowComboDisplayMember
 
         End With
     End Sub

@@ -69,7 +69,7 @@ Public Class frmTransakcje
     Friend Shared Sub AddTransactionColumns(ByVal grid As DataGridView, ByVal periods As DataTable, ByVal types As DataTable, ByVal assets As DataTable)
         grid.ColumnHeadersDefaultCellStyle.BackColor = Color.CornflowerBlue
         grid.Columns.Clear()
-        AddHandler grid.CellFormatting, AddressOf FormatLookup
+        AddHandler grid.CellFormatting, AddressOf SigmaEST.ShowComboDisplayMember
         grid.Columns.Add(LookupColumn("id_okres", "Miesiąc", periods, "nazwa_okresu"))
         grid.Columns.Add(LookupColumn("id_rodzaj_transakcji", "Rodzaj", types, "nazwa_transakcji"))
         grid.Columns.Add(New DataGridViewTextBoxColumn With {.DataPropertyName = "numer_transakcji", .HeaderText = "Numer", .ReadOnly = True, .Width = 60})
@@ -86,21 +86,11 @@ Public Class frmTransakcje
         grid.Columns.Add(New DataGridViewTextBoxColumn With {.DataPropertyName = "uwagi", .HeaderText = "Uwagi", .AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill})
     End Sub
 
-    ''' <summary>A read-only column that shows the displayMember of the source row whose dataProperty it holds.</summary>
-    Private Shared Function LookupColumn(ByVal dataProperty As String, ByVal header As String, ByVal source As DataTable, ByVal displayMember As String) As DataGridViewTextBoxColumn
-        Return New DataGridViewTextBoxColumn With {.DataPropertyName = dataProperty, .HeaderText = header, .ReadOnly = True, .Width = 150,
-                                                   .Tag = New KeyValuePair(Of DataTable, String)(source, displayMember)}
+    Private Shared Function LookupColumn(ByVal dataProperty As String, ByVal header As String, ByVal source As DataTable, ByVal displayMember As String) As DataGridViewComboBoxColumn
+        Return New DataGridViewComboBoxColumn With {.DataPropertyName = dataProperty, .HeaderText = header, .DataSource = source,
+                                                    .ValueMember = dataProperty, .DisplayMember = displayMember, .ReadOnly = True,
+                                                    .DisplayStyle = DataGridViewComboBoxDisplayStyle.Nothing, .Width = 150}
     End Function
-
-    Private Shared Sub FormatLookup(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs)
-        Dim column As DataGridViewColumn = CType(sender, DataGridView).Columns(e.ColumnIndex)
-        If Not TypeOf column.Tag Is KeyValuePair(Of DataTable, String) OrElse IsDBNull(e.Value) OrElse e.Value Is Nothing Then Return
-        Dim lookup As KeyValuePair(Of DataTable, String) = CType(column.Tag, KeyValuePair(Of DataTable, String))
-        Dim found As DataRow() = lookup.Key.Select(column.DataPropertyName & " = " & CInt(e.Value))
-        If found.Length = 0 Then Return
-        e.Value = found(0)(lookup.Value)
-        e.FormattingApplied = True
-    End Sub
 
     Private Shared Function NumberOrAll(ByVal text As String) As Integer
         Dim value As Integer
