@@ -50,6 +50,24 @@ Public Class ModuleTests
     End Sub
 
     <Fact>
+    Public Sub ToolbarStartsTheCalculatorAndNotepadStandIns()
+        Dim main As WinSigmaEST = Database.MainWindow()
+        For Each button As KeyValuePair(Of ToolStripButton, String) In {New KeyValuePair(Of ToolStripButton, String)(main.ToolStripButton1, "xcalc"), New KeyValuePair(Of ToolStripButton, String)(main.ToolStripButton2, "xedit")}
+            button.Key.PerformClick()
+            Dim killed As Boolean = False
+            For i As Integer = 1 To 50
+                Dim pkill As Process = Process.Start("pkill", "-x " & button.Value)
+                pkill.WaitForExit()
+                killed = pkill.ExitCode = 0
+                If killed Then Exit For
+                Threading.Thread.Sleep(100)
+            Next
+            Assert.True(killed, button.Value)
+        Next
+        Assert.True(main.Visible)
+    End Sub
+
+    <Fact>
     Public Sub AccountsAndClassifiersAreSaved()
         Dim main As WinSigmaEST = Database.MainWindow()
         Ui.OnForm(Of frmKonta)(Sub(f)

@@ -1,6 +1,6 @@
 #!/usr/bin/env bash
 # Builds the solution and runs every test under Mono, on an Xvfb display of its own, against a
-# freshly loaded database.
+# freshly loaded database, with stubs/bin on PATH as the start command has it.
 set -euo pipefail
 root=$(cd "$(dirname "$0")/.." && pwd)
 bash "$root/stubs/start-services.sh" --fresh
@@ -10,4 +10,4 @@ xvfb=$!
 trap 'kill $xvfb 2>/dev/null' EXIT
 for i in $(seq 50); do DISPLAY=$display xdpyinfo >/dev/null 2>&1 && break; sleep 0.2; done
 cd "$root"
-DISPLAY=$display MONO_IOMAP=all dotnet test SigmaEST.slnx
+PATH="$root/stubs/bin:$PATH" DISPLAY=$display MONO_IOMAP=all dotnet test SigmaEST.slnx
