@@ -41,10 +41,15 @@ Public Class TransactionTests
         form.txtKlrst.Text = "T"
         form.btFilter.PerformClick()
         Assert.Equal(2, Documents(form, assetId).Length)
+        ' A click on the second row's header under Mono: that row is selected, the current row stays the first.
         form.grdTransactions.CurrentCell = form.grdTransactions.Rows(0).Cells(2)
+        form.grdTransactions.ClearSelection()
+        form.grdTransactions.Rows(1).Selected = True
+        Dim selected As Integer = CInt(CType(form.grdTransactions.Rows(1).DataBoundItem, DataRowView)("numer_transakcji"))
         Ui.AnswerMessageBox(DialogResult.OK)
         form.tsbDelete.PerformClick()
-        Assert.Equal(1, CInt(Database.Scalar("Select count(*) From TTransakcje Where id_srodek_trwaly = @p0", assetId)))
+        Assert.Equal({numbers.Single(Function(n) n <> selected)}, Documents(form, assetId).Select(Function(r) CInt(r("numer_transakcji"))))
+        Assert.Equal(1, CInt(Database.Scalar("Select count(*) From TTransakcje Where id_srodek_trwaly = @p0 And numer_transakcji <> @p1", assetId, selected)))
         form.Close()
     End Sub
 

@@ -147,9 +147,11 @@ Public Class frmTransakcje
         table.Rows.Add(row)
     End Sub
 
+    ''' <summary>The document of the selected row; the current row's only when no row is selected.</summary>
     Private Function CurrentRow() As DataRow
-        If grdTransactions.CurrentRow Is Nothing Then Return Nothing
-        Return CType(grdTransactions.CurrentRow.DataBoundItem, DataRowView).Row
+        Dim gridRow As DataGridViewRow = If(grdTransactions.SelectedRows.Count > 0, grdTransactions.SelectedRows(0), grdTransactions.CurrentRow)
+        If gridRow Is Nothing Then Return Nothing
+        Return CType(gridRow.DataBoundItem, DataRowView).Row
     End Function
 
     Private Sub tsbDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbDelete.Click
