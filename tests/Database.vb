@@ -40,11 +40,11 @@ Public Module Database
         Return main
     End Function
 
-    ''' <summary>Adds an asset of the test year through frmSrodkiTrwaleSzczegoly and returns its id.</summary>
-    Public Function AddAsset(ByVal klrst As String, ByVal number As Integer) As Integer
+    ''' <summary>Adds an asset of the year (the test year unless given) through frmSrodkiTrwaleSzczegoly and returns its id.</summary>
+    Public Function AddAsset(ByVal klrst As String, ByVal number As Integer, Optional ByVal year As Integer = TestYear) As Integer
         Dim dao As New PermanentAssetsDAO
-        dao.InitDAO(TestYear)
-        Dim details As New frmSrodkiTrwaleSzczegoly(dao, TestYear)
+        dao.InitDAO(year)
+        Dim details As New frmSrodkiTrwaleSzczegoly(dao, year)
         details.Show()
         details.txtClassificator.Text = klrst
         details.txtNumber.Text = number.ToString
@@ -52,7 +52,7 @@ Public Module Database
         details.txtPrice.Text = (12D).ToString("F2")
         details.cmbAmortizationTypes.SelectedIndex = 1
         details.btSave.PerformClick()
-        Return CInt(Scalar("Select id_srodek_trwaly From TSrodkiTrwale Where klrst = @p0 And numer_inwentarzowy = @p1", klrst, number))
+        Return CInt(Scalar("Select s.id_srodek_trwaly From TSrodkiTrwale s Join TOkresyBilansowe b On b.id_okres_bilansowy = s.id_okres_bilansowy Where s.klrst = @p0 And s.numer_inwentarzowy = @p1 And b.rok = @p2", klrst, number, year))
     End Function
 
     Public Function Scalar(ByVal sql As String, ByVal ParamArray values As Object()) As Object

@@ -78,6 +78,13 @@ Public Class TransactionTests
 
         Dim xml As String = CStr(Database.Scalar("select dbo.EST_ExportujXML(@p0) as miesiac", ids))
         Database.Scalar("Exec EST_UtworzOkresBilansowy @p0, 1", 2040)
+        Database.AddAsset("X", 1, 2040)
+        ' A file whose last document is for an asset that the year does not hold is refused whole.
+        Dim unknownAsset As String = xml.Replace("</dokumenty>", "<dokument klrst=""801"" numer_inwentarzowy=""2001"" nazwa=""Biurko"" rodzaj=""OT"" miesiac=""2"" data=""2026-02-11"" wartosc_poczatkowa=""800.00"" wartosc_umorzenia=""0.00"" wartosc_amortyzacji=""0.00""/></dokumenty>")
+        Dim refused As SqlClient.SqlException = Assert.Throws(Of SqlClient.SqlException)(Sub() Database.Scalar("exec EST_ImportujXML @p0,@p1 ", unknownAsset, 2040))
+        Assert.Contains("klrst 801, numer inwentarzowy 2001 (Biurko)", refused.Message)
+        Assert.Equal(0, CInt(Database.Scalar("Select count(*) From TTransakcje t Join TOkresyBilansowe b On b.id_okres_bilansowy = t.id_okres_bilansowy Where b.rok = 2040")))
+        Assert.Equal(0, CInt(Database.Scalar("Select count(*) From TSrodkiTrwale Where klrst = '801'")))
         Database.Scalar("exec EST_ImportujXML @p0,@p1 ", xml, 2040)
         Database.Scalar("exec EST_ImportujXML @p0,@p1 ", DBNull.Value, 2040)
 

@@ -183,7 +183,8 @@ create function EST_atrybut(p_dokument xml, p_nazwa text) returns text as $$
 $$ language sql;
 
 -- Adds the documents of such an XML text to year p_rok, the asset found by klrst and inventory
--- number (made when it is missing), the type by symbol, the month by number; NULL adds nothing.
+-- number, the type by symbol, the month by number; NULL adds nothing. A document whose asset the
+-- year does not hold stops the import, and nothing of the text is added.
 create function EST_ImportujXML(p_xml text, p_rok integer) returns void as $$
 declare
     v_okres_bilansowy integer := (select id_okres_bilansowy from TOkresyBilansowe where rok = p_rok);
@@ -199,9 +200,8 @@ begin
         select id_srodek_trwaly into v_srodek from TSrodkiTrwale where id_okres_bilansowy = v_okres_bilansowy
             and klrst = EST_atrybut(d, 'klrst') and numer_inwentarzowy = EST_atrybut(d, 'numer_inwentarzowy')::integer;
         if v_srodek is null then
-            insert into TSrodkiTrwale (id_okres_bilansowy, klrst, numer_inwentarzowy, nazwa)
-            values (v_okres_bilansowy, EST_atrybut(d, 'klrst'), EST_atrybut(d, 'numer_inwentarzowy')::integer, EST_atrybut(d, 'nazwa'))
-            returning id_srodek_trwaly into v_srodek;
+            raise exception 'Brak środka trwałego klrst %, numer inwentarzowy % (%) w roku %: nie zaimportowano żadnego dokumentu',
+                EST_atrybut(d, 'klrst'), EST_atrybut(d, 'numer_inwentarzowy'), EST_atrybut(d, 'nazwa'), p_rok;
         end if;
         v_rodzaj := (select id_rodzaj_transakcji from TRodzajeTransakcji where symbol_transakcji = EST_atrybut(d, 'rodzaj'));
         v_okres := (select id_okres from TOkresy where id_okres_bilansowy = v_okres_bilansowy and miesiac = EST_atrybut(d, 'miesiac')::integer);
