@@ -40,6 +40,23 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub ReportListComputesAParameterDefaultGivenAsAnExpression()
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "raporty-wyrazenie")
+        IO.Directory.CreateDirectory(folder)
+        IO.File.WriteAllText(IO.Path.Combine(folder, "rok.rdl"),
+            "<Report><ReportParameters><ReportParameter Name=""rok""><DataType>Integer</DataType>" &
+            "<DefaultValue><Values><Value>=Year(Now) - 1</Value></Values></DefaultValue></ReportParameter></ReportParameters></Report>")
+        Dim list As New frmRaporty(folder, Nothing)
+        Using boxes As New Ui.MessageBoxes
+            list.Show()
+            Assert.Empty(boxes.Texts)
+        End Using
+        Dim reports As List(Of SigmaReport) = CType(GetType(frmRaporty).GetField("LocalReportsList", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(list), List(Of SigmaReport))
+        Assert.Equal((Date.Today.Year - 1).ToString, reports.Single.GetReportParameterValue("rok"))
+        list.Close()
+    End Sub
+
+    <Fact>
     Public Sub PreviewFillsTheViewerWithTheRowsOfEachQuery()
         Database.Connect()
         Dim assetId As Integer = Database.AddAsset("R", 7)
