@@ -35,17 +35,7 @@ Public Class AssetTests
         Dim dao As New PermanentAssetsDAO
         dao.InitDAO(Database.TestYear)
         Dim edit As New frmSrodkiTrwaleSzczegoly(dao, id, Database.TestYear, False)
-        Dim stayedOpen As Boolean
-        Ui.OnForm(Of frmSrodkiTrwaleSzczegoly)(Sub(f)
-                                                   f.txtName.Text = "Zmieniona"
-                                                   Ui.AnswerMessageBox(DialogResult.No)
-                                                   f.btCancel.PerformClick()
-                                                   stayedOpen = f.Visible
-                                                   Ui.AnswerMessageBox(DialogResult.Yes)
-                                                   f.btCancel.PerformClick()
-                                               End Sub)
-        edit.ShowDialog()
-        Assert.True(stayedOpen)
+        Assert.Equal({1, 1}, Ui.ClosingAChangedForm(edit, Sub() edit.txtName.Text = "Zmieniona", edit.btCancel))
         Assert.Equal("Środek A2200", Database.Scalar("Select nazwa From TSrodkiTrwale Where id_srodek_trwaly = @p0", id))
     End Sub
 

@@ -92,6 +92,18 @@ Public Class ModuleTests
     End Sub
 
     <Fact>
+    Public Sub ClassifiersCloseWithoutAQuestionUnlessChangedAndAskOnce()
+        Dim main As WinSigmaEST = Database.MainWindow()
+        Dim unchanged As New frmKlasyfikatory(main, 1)
+        Assert.Equal({0, -1}, Ui.ClosingAChangedForm(unchanged, Sub() Return, unchanged.btCancel))
+        Dim changed As New frmKlasyfikatory(main, 1)
+        Assert.Equal({1, 1}, Ui.ClosingAChangedForm(changed, Sub()
+                                                                 Dim places As DataTable = CType(changed.grdUsagePlace.DataSource, DataTable)
+                                                                 places.Rows.Add(places.NewRow())
+                                                             End Sub, changed.btCancel))
+    End Sub
+
+    <Fact>
     Public Sub ConfigurationParametersAndDictionariesAreSaved()
         Dim main As WinSigmaEST = Database.MainWindow()
         Ui.OnForm(Of frmkonfiguracja2)(Sub(f)

@@ -29,18 +29,44 @@ Public Module Ui
         Return opened
     End Function
 
-    ''' <summary>Answers every message box with OK until disposed, keeping what they said.</summary>
+    ''' <summary>
+    ''' Shows form modally, makes change and presses its close button answering No to the questions;
+    ''' then, if the form is still shown once its message loop has run on, presses it again answering
+    ''' Yes. Returns the number of questions each press brought (-1 for a second press that the
+    ''' closed form never got).
+    ''' </summary>
+    Public Function ClosingAChangedForm(ByVal form As Form, ByVal change As Action, ByVal close As Button) As Integer()
+        Dim asked As Integer() = {-1, -1}
+        Using boxes As New MessageBoxes With {.Answer = DialogResult.No}
+            OnForm(Function(f) f Is form, Sub()
+                                              change()
+                                              close.PerformClick()
+                                              asked(0) = boxes.Texts.Count
+                                              OnForm(Function(f) f Is form, Sub()
+                                                                                boxes.Answer = DialogResult.Yes
+                                                                                asked(1) = 0
+                                                                                close.PerformClick()
+                                                                            End Sub)
+                                          End Sub)
+            form.ShowDialog()
+            If asked(1) = 0 Then asked(1) = boxes.Texts.Count - asked(0)
+        End Using
+        Return asked
+    End Function
+
+    ''' <summary>Answers every message box with Answer (OK unless set) until disposed, keeping what they said.</summary>
     Public Class MessageBoxes
         Implements IDisposable
 
         Public ReadOnly Texts As New List(Of String)
+        Public Answer As DialogResult = DialogResult.OK
         Private ReadOnly Watch As New Timer With {.Interval = 50}
 
         Public Sub New()
             AddHandler Watch.Tick, Sub()
                                        For Each box As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible AndAlso f.GetType.Name = "MessageBoxForm").ToList
                                            Texts.Add(CStr(box.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box)))
-                                           box.DialogResult = DialogResult.OK
+                                           box.DialogResult = Answer
                                        Next
                                    End Sub
             Watch.Start()

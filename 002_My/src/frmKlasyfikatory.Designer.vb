@@ -36,7 +36,7 @@ Partial Class frmKlasyfikatory
         Me.tpUsagePlace = New System.Windows.Forms.TabPage()
         Me.grdUsagePlace = New System.Windows.Forms.DataGridView()
         Me.GroupBox2 = New System.Windows.Forms.GroupBox()
-        Me.btCancel = New System.Windows.Forms.Button()
+        Me.btCancel = New DialogButton()
         Me.btSave = New System.Windows.Forms.Button()
         Me.tpGusGroups = New System.Windows.Forms.TabPage()
         Me.grdGusGroups = New System.Windows.Forms.DataGridView()
@@ -281,7 +281,7 @@ Partial Class frmKlasyfikatory
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
     Friend WithEvents btSave As System.Windows.Forms.Button
-    Friend WithEvents btCancel As System.Windows.Forms.Button
+    Friend WithEvents btCancel As DialogButton
     Friend WithEvents tcClassificators As System.Windows.Forms.TabControl
     Friend WithEvents tpResponsiblePerson As System.Windows.Forms.TabPage
     Friend WithEvents grdResponsiblePersons As System.Windows.Forms.DataGridView

@@ -33,8 +33,8 @@ Partial Class frmKonfiguracja
         Me.tbServer = New System.Windows.Forms.TextBox()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.Label1 = New System.Windows.Forms.Label()
-        Me.btnSave = New System.Windows.Forms.Button()
-        Me.btnCancel = New System.Windows.Forms.Button()
+        Me.btnSave = New DialogButton()
+        Me.btnCancel = New DialogButton()
         Me.BtnAdd = New System.Windows.Forms.Button()
         Me.btnDel = New System.Windows.Forms.Button()
         Me.lbDataBaseList = New System.Windows.Forms.ListBox()
@@ -239,8 +239,8 @@ Partial Class frmKonfiguracja
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents tbPasswd As System.Windows.Forms.TextBox
     Friend WithEvents tbUser As System.Windows.Forms.TextBox
-    Friend WithEvents btnSave As System.Windows.Forms.Button
-    Friend WithEvents btnCancel As System.Windows.Forms.Button
+    Friend WithEvents btnSave As DialogButton
+    Friend WithEvents btnCancel As DialogButton
     Friend WithEvents BtnAdd As System.Windows.Forms.Button
     Friend WithEvents btnDel As System.Windows.Forms.Button
     Friend WithEvents lbDataBaseList As System.Windows.Forms.ListBox

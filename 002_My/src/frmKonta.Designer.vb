@@ -32,7 +32,7 @@ Partial Class frmKonta
         Me.tpPositions = New System.Windows.Forms.TabPage()
         Me.grdAccountGroupPositions = New System.Windows.Forms.DataGridView()
         Me.GroupBox2 = New System.Windows.Forms.GroupBox()
-        Me.btCancel = New System.Windows.Forms.Button()
+        Me.btCancel = New DialogButton()
         Me.btSave = New System.Windows.Forms.Button()
         Me.GroupBox1.SuspendLayout()
         Me.tcAccounts.SuspendLayout()
@@ -197,7 +197,7 @@ Partial Class frmKonta
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
     Friend WithEvents btSave As System.Windows.Forms.Button
-    Friend WithEvents btCancel As System.Windows.Forms.Button
+    Friend WithEvents btCancel As DialogButton
     Friend WithEvents tcAccounts As System.Windows.Forms.TabControl
     Friend WithEvents tpAccount As System.Windows.Forms.TabPage
     Friend WithEvents grdAccount As System.Windows.Forms.DataGridView

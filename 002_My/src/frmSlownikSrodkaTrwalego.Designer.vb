@@ -20,7 +20,7 @@ Partial Class frmSlownikSrodkaTrwalego
         Me.grdDictionaries = New System.Windows.Forms.DataGridView()
         Me.grdRows = New System.Windows.Forms.DataGridView()
         Me.btSave = New System.Windows.Forms.Button()
-        Me.btClose = New System.Windows.Forms.Button()
+        Me.btClose = New DialogButton()
         CType(Me.grdDictionaries, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.grdRows, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -77,5 +77,5 @@ Partial Class frmSlownikSrodkaTrwalego
     Friend WithEvents grdDictionaries As System.Windows.Forms.DataGridView
     Friend WithEvents grdRows As System.Windows.Forms.DataGridView
     Friend WithEvents btSave As System.Windows.Forms.Button
-    Friend WithEvents btClose As System.Windows.Forms.Button
+    Friend WithEvents btClose As DialogButton
 End Class

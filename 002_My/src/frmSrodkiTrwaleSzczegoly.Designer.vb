@@ -66,7 +66,7 @@ Partial Class frmSrodkiTrwaleSzczegoly
         Me.Label7 = New System.Windows.Forms.Label()
         Me.Label6 = New System.Windows.Forms.Label()
         Me.GroupBox2 = New System.Windows.Forms.GroupBox()
-        Me.btCancel = New System.Windows.Forms.Button()
+        Me.btCancel = New DialogButton()
         Me.btSave = New System.Windows.Forms.Button()
         Me.PictureBox1 = New System.Windows.Forms.PictureBox()
         Me.lblTitle = New System.Windows.Forms.Label()
@@ -709,7 +709,7 @@ Partial Class frmSrodkiTrwaleSzczegoly
     Friend WithEvents txtClassificator As myStringBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents ErrorProvider As System.Windows.Forms.ErrorProvider
-    Friend WithEvents btCancel As System.Windows.Forms.Button
+    Friend WithEvents btCancel As DialogButton
     Friend WithEvents cmbHelpAccount As myComboBox
     Friend WithEvents Label19 As System.Windows.Forms.Label
 End Class
