@@ -70,25 +70,15 @@ Public Class ModuleTests
     <Fact>
     Public Sub AccountsAndClassifiersAreSaved()
         Dim main As WinSigmaEST = Database.MainWindow()
-        Ui.OnForm(Of frmKonta)(Sub(f)
-                                   Dim account As DataRow = CType(f.grdAccount.DataSource, DataTable).NewRow
-                                   account("konto") = "011"
-                                   account("nazwa_konta") = "Środki trwałe"
-                                   CType(f.grdAccount.DataSource, DataTable).Rows.Add(account)
-                                   f.btSave.PerformClick()
-                               End Sub)
-        main.ShowAccountForm()
-        Assert.Equal("Środki trwałe", Database.Scalar("Select k.nazwa_konta From TKonta k Join TOkresyBilansowe b On b.id_okres_bilansowy = k.id_okres_bilansowy Where b.rok = @p0 And k.konto = '011'", Database.TestYear))
-
-        Ui.OnForm(Of frmKlasyfikatory)(Sub(f)
-                                           Dim place As DataRow = CType(f.grdUsagePlace.DataSource, DataTable).NewRow
-                                           place("symbol_klasyfikatora") = "M1"
-                                           place("nazwa_klasyfikatora") = "Biuro"
-                                           CType(f.grdUsagePlace.DataSource, DataTable).Rows.Add(place)
-                                           f.btSave.PerformClick()
-                                       End Sub)
-        main.ShowClassificatorsForm()
-        Assert.Equal(6, CInt(Database.Scalar("Select id_grupa_klasyfikatorow From TKlasyfikatory Where symbol_klasyfikatora = 'M1'")))
+        Using boxes As New Ui.MessageBoxes
+            Ui.OnForm(Of frmKonta)(Sub(f) Ui.TypeRows(f.grdAccount, AddressOf f.btSave.PerformClick, {"011", "Srodki trwale"}))
+            main.ShowAccountForm()
+            Ui.OnForm(Of frmKlasyfikatory)(Sub(f) Ui.TypeRows(f.grdResponsiblePersons, AddressOf f.btSave.PerformClick, {"JK", "Jan Kowalski"}, {"AN", "Anna Nowak"}))
+            main.ShowClassificatorsForm()
+            Assert.Empty(boxes.Texts)
+        End Using
+        Assert.Equal("011/Srodki trwale", Database.Scalar("Select string_agg(coalesce(k.konto, '') || '/' || coalesce(k.nazwa_konta, ''), ', ') From TKonta k Join TOkresyBilansowe b On b.id_okres_bilansowy = k.id_okres_bilansowy Where b.rok = @p0", Database.TestYear))
+        Assert.Equal("AN/Anna Nowak, JK/Jan Kowalski", Database.Scalar("Select string_agg(coalesce(symbol_klasyfikatora, '') || '/' || coalesce(nazwa_klasyfikatora, ''), ', ' Order By symbol_klasyfikatora) From TKlasyfikatory Where id_grupa_klasyfikatorow = 2"))
     End Sub
 
     <Fact>

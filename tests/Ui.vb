@@ -54,6 +54,25 @@ Public Module Ui
         Return asked
     End Function
 
+    ''' <summary>
+    ''' Types rows into grid as a user does, with xdotool's keys on the display while the form's own
+    ''' message loop runs: the current cell on the first column of the "*" row, then each row's
+    ''' values with Tab between them and Enter after the last; then runs done.
+    ''' </summary>
+    Public Sub TypeRows(ByVal grid As DataGridView, ByVal done As Action, ByVal ParamArray rows As String()())
+        grid.Focus()
+        grid.CurrentCell = grid.Rows(grid.NewRowIndex).Cells(grid.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.Visible).Index)
+        Dim keys As String = String.Join("; ", rows.Select(Function(row) String.Join("; xdotool key Tab; ", row.Select(Function(value) "xdotool type --delay 30 '" & value & "'")) & "; xdotool key Return"))
+        Dim xdotool As Process = Process.Start("sh", "-c """ & keys & """")
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   If Not xdotool.HasExited Then Return
+                                   timer.Dispose()
+                                   done()
+                               End Sub
+        timer.Start()
+    End Sub
+
     ''' <summary>Answers every message box with Answer (OK unless set) until disposed, keeping what they said.</summary>
     Public Class MessageBoxes
         Implements IDisposable

@@ -26,20 +26,20 @@ Partial Class frmKlasyfikatory
         Me.GroupBox1 = New System.Windows.Forms.GroupBox()
         Me.tcClassificators = New System.Windows.Forms.TabControl()
         Me.tpResponsiblePerson = New System.Windows.Forms.TabPage()
-        Me.grdResponsiblePersons = New System.Windows.Forms.DataGridView()
+        Me.grdResponsiblePersons = New EditableGrid()
         Me.tpDestinations = New System.Windows.Forms.TabPage()
-        Me.grdDestinations = New System.Windows.Forms.DataGridView()
+        Me.grdDestinations = New EditableGrid()
         Me.tpWayOfUsage = New System.Windows.Forms.TabPage()
-        Me.grdWayOFUsage = New System.Windows.Forms.DataGridView()
+        Me.grdWayOFUsage = New EditableGrid()
         Me.tpOwnerTypes = New System.Windows.Forms.TabPage()
-        Me.grdOwnerTypes = New System.Windows.Forms.DataGridView()
+        Me.grdOwnerTypes = New EditableGrid()
         Me.tpUsagePlace = New System.Windows.Forms.TabPage()
-        Me.grdUsagePlace = New System.Windows.Forms.DataGridView()
+        Me.grdUsagePlace = New EditableGrid()
         Me.GroupBox2 = New System.Windows.Forms.GroupBox()
         Me.btCancel = New DialogButton()
         Me.btSave = New System.Windows.Forms.Button()
         Me.tpGusGroups = New System.Windows.Forms.TabPage()
-        Me.grdGusGroups = New System.Windows.Forms.DataGridView()
+        Me.grdGusGroups = New EditableGrid()
         Me.GroupBox1.SuspendLayout()
         Me.tcClassificators.SuspendLayout()
         Me.tpResponsiblePerson.SuspendLayout()
@@ -284,15 +284,15 @@ Partial Class frmKlasyfikatory
     Friend WithEvents btCancel As DialogButton
     Friend WithEvents tcClassificators As System.Windows.Forms.TabControl
     Friend WithEvents tpResponsiblePerson As System.Windows.Forms.TabPage
-    Friend WithEvents grdResponsiblePersons As System.Windows.Forms.DataGridView
+    Friend WithEvents grdResponsiblePersons As EditableGrid
     Friend WithEvents tpDestinations As System.Windows.Forms.TabPage
-    Friend WithEvents grdDestinations As System.Windows.Forms.DataGridView
+    Friend WithEvents grdDestinations As EditableGrid
     Friend WithEvents tpWayOfUsage As System.Windows.Forms.TabPage
-    Friend WithEvents grdWayOFUsage As System.Windows.Forms.DataGridView
+    Friend WithEvents grdWayOFUsage As EditableGrid
     Friend WithEvents tpOwnerTypes As System.Windows.Forms.TabPage
-    Friend WithEvents grdOwnerTypes As System.Windows.Forms.DataGridView
+    Friend WithEvents grdOwnerTypes As EditableGrid
     Friend WithEvents tpUsagePlace As System.Windows.Forms.TabPage
-    Friend WithEvents grdUsagePlace As System.Windows.Forms.DataGridView
+    Friend WithEvents grdUsagePlace As EditableGrid
     Friend WithEvents tpGusGroups As TabPage
-    Friend WithEvents grdGusGroups As DataGridView
+    Friend WithEvents grdGusGroups As EditableGrid
 End Class

@@ -26,11 +26,11 @@ Partial Class frmKonta
         Me.GroupBox1 = New System.Windows.Forms.GroupBox()
         Me.tcAccounts = New System.Windows.Forms.TabControl()
         Me.tpAccount = New System.Windows.Forms.TabPage()
-        Me.grdAccount = New System.Windows.Forms.DataGridView()
+        Me.grdAccount = New EditableGrid()
         Me.tpAccountGroups = New System.Windows.Forms.TabPage()
-        Me.grdAccountGroups = New System.Windows.Forms.DataGridView()
+        Me.grdAccountGroups = New EditableGrid()
         Me.tpPositions = New System.Windows.Forms.TabPage()
-        Me.grdAccountGroupPositions = New System.Windows.Forms.DataGridView()
+        Me.grdAccountGroupPositions = New EditableGrid()
         Me.GroupBox2 = New System.Windows.Forms.GroupBox()
         Me.btCancel = New DialogButton()
         Me.btSave = New System.Windows.Forms.Button()
@@ -200,9 +200,9 @@ Partial Class frmKonta
     Friend WithEvents btCancel As DialogButton
     Friend WithEvents tcAccounts As System.Windows.Forms.TabControl
     Friend WithEvents tpAccount As System.Windows.Forms.TabPage
-    Friend WithEvents grdAccount As System.Windows.Forms.DataGridView
+    Friend WithEvents grdAccount As EditableGrid
     Friend WithEvents tpAccountGroups As System.Windows.Forms.TabPage
-    Friend WithEvents grdAccountGroups As System.Windows.Forms.DataGridView
+    Friend WithEvents grdAccountGroups As EditableGrid
     Friend WithEvents tpPositions As System.Windows.Forms.TabPage
-    Friend WithEvents grdAccountGroupPositions As System.Windows.Forms.DataGridView
+    Friend WithEvents grdAccountGroupPositions As EditableGrid
 End Class

@@ -21,7 +21,7 @@ Partial Class frmParametry
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmParametry))
         Me.GroupBox1 = New System.Windows.Forms.GroupBox
-        Me.grdParametry = New System.Windows.Forms.DataGridView
+        Me.grdParametry = New EditableGrid
         Me.btnOK = New System.Windows.Forms.Button
         Me.btnCancel = New System.Windows.Forms.Button
         Me.GroupBox2 = New System.Windows.Forms.GroupBox
@@ -107,6 +107,6 @@ Partial Class frmParametry
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents btnOK As System.Windows.Forms.Button
     Friend WithEvents btnCancel As System.Windows.Forms.Button
-    Friend WithEvents grdParametry As System.Windows.Forms.DataGridView
+    Friend WithEvents grdParametry As EditableGrid
     Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
 End Class

@@ -25,11 +25,11 @@ Partial Class frmSlowniki
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmSlowniki))
         Me.TabControl1 = New System.Windows.Forms.TabControl()
         Me.tpGropus = New System.Windows.Forms.TabPage()
-        Me.grdGroups = New System.Windows.Forms.DataGridView()
+        Me.grdGroups = New EditableGrid()
         Me.tpPlaces = New System.Windows.Forms.TabPage()
-        Me.grdPlaces = New System.Windows.Forms.DataGridView()
+        Me.grdPlaces = New EditableGrid()
         Me.tpTypes = New System.Windows.Forms.TabPage()
-        Me.grdBrands = New System.Windows.Forms.DataGridView()
+        Me.grdBrands = New EditableGrid()
         Me.GroupBox1 = New System.Windows.Forms.GroupBox()
         Me.Button2 = New System.Windows.Forms.Button()
         Me.btSave = New System.Windows.Forms.Button()
@@ -199,8 +199,8 @@ Partial Class frmSlowniki
     Friend WithEvents tpTypes As System.Windows.Forms.TabPage
     Friend WithEvents Button2 As System.Windows.Forms.Button
     Friend WithEvents btSave As System.Windows.Forms.Button
-    Friend WithEvents grdGroups As System.Windows.Forms.DataGridView
-    Friend WithEvents grdPlaces As System.Windows.Forms.DataGridView
-    Friend WithEvents grdBrands As System.Windows.Forms.DataGridView
+    Friend WithEvents grdGroups As EditableGrid
+    Friend WithEvents grdPlaces As EditableGrid
+    Friend WithEvents grdBrands As EditableGrid
     Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
 End Class
