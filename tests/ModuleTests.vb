@@ -120,10 +120,18 @@ Public Class ModuleTests
         main.ShowPermanentAssetsDicForm()
         Assert.Equal("Kolor", Database.Scalar("Select s.nazwa From TSlowniki s Join TSlownikiWiersze w On w.id_slownik = s.id_slownik Where w.nazwa = 'Czerwony'"))
 
-        Dim parameters As New frmParametry
-        parameters.Show()
-        CType(parameters.grdParametry.DataSource, DataTable).Select("nazwa = 'Nazwa'").Single()("wartosc_s") = "Sigma Warszawa"
-        parameters.btnOK.PerformClick()
+        ' A String parameter takes its value in the string column only, typed as a user does.
+        Dim dateEdited As Boolean = True
+        Ui.OnForm(Of frmParametry)(Sub(f)
+                                       Dim place As DataGridViewRow = f.grdParametry.Rows.Cast(Of DataGridViewRow).Single(Function(r) "Nazwa".Equals(r.Cells(0).Value))
+                                       Ui.TypeRows(place.Cells(3), Sub()
+                                                                       f.grdParametry.CurrentCell = place.Cells(4)
+                                                                       dateEdited = f.grdParametry.BeginEdit(True)
+                                                                       f.btnOK.PerformClick()
+                                                                   End Sub, {"Sigma Warszawa"})
+                                   End Sub)
+        Call New frmParametry().ShowDialog()
+        Assert.False(dateEdited)
         Assert.Equal("Sigma Warszawa", Database.Scalar("Select wartosc_s From TParametrySystemu Where nazwa = 'Nazwa'"))
 
         Dim dictionaryForm As New frmSlowniki

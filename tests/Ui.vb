@@ -60,8 +60,14 @@ Public Module Ui
     ''' values with Tab between them and Enter after the last; then runs done.
     ''' </summary>
     Public Sub TypeRows(ByVal grid As DataGridView, ByVal done As Action, ByVal ParamArray rows As String()())
+        TypeRows(grid.Rows(grid.NewRowIndex).Cells(grid.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.Visible).Index), done, rows)
+    End Sub
+
+    ''' <summary>As TypeRows, starting at the given cell.</summary>
+    Public Sub TypeRows(ByVal start As DataGridViewCell, ByVal done As Action, ByVal ParamArray rows As String()())
+        Dim grid As DataGridView = start.DataGridView
         grid.Focus()
-        grid.CurrentCell = grid.Rows(grid.NewRowIndex).Cells(grid.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.Visible).Index)
+        grid.CurrentCell = start
         Dim keys As String = String.Join("; ", rows.Select(Function(row) String.Join("; xdotool key Tab; ", row.Select(Function(value) "xdotool type --delay 30 '" & value & "'")) & "; xdotool key Return"))
         Dim xdotool As Process = Process.Start("sh", "-c """ & keys & """")
         Dim timer As New Timer With {.Interval = 200}

@@ -4,7 +4,8 @@
 ''' cell enters the "*" row, cancels that and calls it again while it removes its own "*" row, so an
 ''' empty row is committed, grid rows and table rows no longer match and typed values are lost. Here,
 ''' under Mono, entering the "*" row adds nothing; the first key typed into it adds one row of the
-''' table and goes on in that row's cell. Elsewhere the grid behaves as it always does.
+''' table and goes on in that row's cell. A cell unlocked in a read-only column can be edited under
+''' Mono too (see BeginEdit). Elsewhere the grid behaves as it always does.
 ''' </summary>
 Public Class EditableGrid
     Inherits DataGridView
@@ -21,12 +22,30 @@ Public Class EditableGrid
             MyBase.OnUserAddedRow(e)
             Return
         End If
+        ' The row left is committed, as by the AddNew that is skipped here.
+        BindingContext(DataSource, DataMember).EndCurrentEdit()
         ' Reached by the keyboard (Enter after a typed row), the "*" row starts at its first column,
         ' as Tab at the end of a row does.
         If Control.MouseButtons = MouseButtons.None AndAlso CurrentCell IsNot Nothing Then
             CurrentCell = Rows(NewRowIndex).Cells(Columns.Cast(Of DataGridViewColumn).First(Function(c) c.Visible).Index)
         End If
     End Sub
+
+    ''' <summary>
+    ''' A cell set to ReadOnly False in a read-only column is editable under .NET; Mono's BeginEdit
+    ''' refuses it while the column is read-only, so here the column is unlocked for that one call.
+    ''' The column's other cells still report ReadOnly and stay refused.
+    ''' </summary>
+    Public Overrides Function BeginEdit(ByVal selectAll As Boolean) As Boolean
+        Dim column As DataGridViewColumn = If(CurrentCell Is Nothing, Nothing, CurrentCell.OwningColumn)
+        If Not OnMono OrElse column Is Nothing OrElse Not column.ReadOnly OrElse CurrentCell.ReadOnly Then Return MyBase.BeginEdit(selectAll)
+        column.ReadOnly = False
+        Try
+            Return MyBase.BeginEdit(selectAll)
+        Finally
+            column.ReadOnly = True
+        End Try
+    End Function
 
     Protected Overrides Sub OnCellBeginEdit(ByVal e As DataGridViewCellCancelEventArgs)
         Dim table As DataTable = BoundTable()
