@@ -54,6 +54,15 @@ Public Class ReportTests
         Dim reports As List(Of SigmaReport) = CType(GetType(frmRaporty).GetField("LocalReportsList", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(list), List(Of SigmaReport))
         Assert.Equal((Date.Today.Year - 1).ToString, reports.Single.GetReportParameterValue("rok"))
         list.Close()
+
+        ' An expression that does not compile is named in a message.
+        IO.File.WriteAllText(IO.Path.Combine(folder, "rok.rdl"), IO.File.ReadAllText(IO.Path.Combine(folder, "rok.rdl")).Replace("Year(Now)", "Year(Nowx)"))
+        Dim failing As New frmRaporty(folder, Nothing)
+        Using boxes As New Ui.MessageBoxes
+            failing.Show()
+            Assert.Contains("Year(Nowx) - 1", boxes.Texts.Single)
+        End Using
+        failing.Close()
     End Sub
 
     <Fact>
@@ -117,6 +126,17 @@ Public Class ReportTests
         configured.Show()
         Assert.Equal({1, 1, 1}, {"L", "R", "O"}.Select(Function(k) configured.tvReports.Nodes(k).Nodes.Count))
         configured.Close()
+
+        ' A configuration of local reports only, with no report server.
+        Dim localOnly As String = IO.Path.Combine(IO.Path.GetTempPath(), "reports-local.xml")
+        IO.File.WriteAllText(localOnly, IO.File.ReadAllText(IO.Path.GetFullPath("..\..\..\..\001_SigmaReports\example\reports.xml")).Replace("<reportServer>http://localhost/ReportServer</reportServer>", ""))
+        Dim withoutServer As New frmRaporty(localOnly, Nothing, Nothing, Nothing)
+        Using boxes As New Ui.MessageBoxes
+            withoutServer.Show()
+            Assert.Empty(boxes.Texts)
+        End Using
+        Assert.Equal(1, withoutServer.tvReports.Nodes("L").Nodes.Count)
+        withoutServer.Close()
 
         Dim remote As New frmPodgladRaportu(New SigmaReport("Remote", "Zestawienie", "/Sigma/Zestawienie", Nothing), "http://localhost/ReportServer")
         remote.Show()

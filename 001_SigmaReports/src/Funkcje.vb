@@ -27,6 +27,8 @@ Module Funkcje
             Catch ex As Exception
                 MsgBox("Eval : " & ex.Message, MsgBoxStyle.Exclamation)
             End Try
+        Else
+            MsgBox("Eval : " & Kod_wyrazenia & " : " & Results.Errors(0).ErrorText, MsgBoxStyle.Exclamation)
         End If
         Return ev
     End Function

@@ -130,7 +130,9 @@ Public Class frmRaporty
                     End If
                 End If
 
-                Me.ReportServerUrl = ReportsLocalConfig.GetSection("reportServer").GetValue
+                If Not ReportsLocalConfig.GetSection("reportServer") Is Nothing Then
+                    Me.ReportServerUrl = ReportsLocalConfig.GetSection("reportServer").GetValue
+                End If
 
                 Me.LoadReportsFromXml()
             End If
@@ -206,7 +208,7 @@ Public Class frmRaporty
             Dim LocalReportDef As New SigmaReport("Other", DigitShortName, digitName, Connection)
             LocalReportDef.LoadDefinition()
 
-            Me.OtherReportsNode.Nodes.Add(Me.LocalReportsList.Count.ToString, LocalReportDef.GetReportName, "report", "report")
+            Me.OtherReportsNode.Nodes.Add(Me.OtherReportsList.Count.ToString, LocalReportDef.GetReportName, "report", "report")
             Me.OtherReportsList.Add(LocalReportDef)
         Next
     End Sub
