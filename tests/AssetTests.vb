@@ -43,7 +43,8 @@ Public Class AssetTests
     Public Sub SearchFiltersTheAssetListByKlrst()
         Dim main As WinSigmaEST = Database.MainWindow()
         Database.AddAsset("S1", 1)
-        Database.AddAsset("S2", 2)
+        ' An asset with no amortization type is listed too.
+        Database.Scalar("Update TSrodkiTrwale Set id_klasyfikator_typ_amortyzacji = Null Where id_srodek_trwaly = @p0", Database.AddAsset("S2", 2))
         Dim application As frmAplikacja = main.MdiChildren.OfType(Of frmAplikacja).Single
         application.txtNumber.Text = "S2"
         application.btSearch.PerformClick()

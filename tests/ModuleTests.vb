@@ -91,6 +91,12 @@ Public Class ModuleTests
                                                                  Dim places As DataTable = CType(changed.grdUsagePlace.DataSource, DataTable)
                                                                  places.Rows.Add(places.NewRow())
                                                              End Sub, changed.btCancel))
+        ' Accounts ask when only an account group was changed.
+        Dim accounts As New frmKonta(main)
+        Assert.Equal(1, Ui.ClosingAChangedForm(accounts, Sub()
+                                                             Dim groups As DataTable = CType(accounts.grdAccountGroups.DataSource, DataTable)
+                                                             groups.Rows.Add(groups.NewRow())
+                                                         End Sub, accounts.btCancel)(0))
     End Sub
 
     <Fact>
@@ -103,6 +109,17 @@ Public Class ModuleTests
                                        End Sub)
         main.KonfiguracjaAplikacjiToolStripMenuItem.PerformClick()
         Assert.Equal("/tmp", Database.Scalar("Select wartosc From TKonfiguracja Where klucz = @p0", "Export\Import do XML"))
+        ' A value still being edited in the grid when the form closes.
+        Ui.OnForm(Of frmkonfiguracja2)(Sub(f)
+                                           Dim grid As DataGridView = f.KonfiguracjaDataGridView
+                                           grid.CurrentCell = grid.Rows.Cast(Of DataGridViewRow).Single(Function(r) "/tmp".Equals(r.Cells(f.WartoscDataGridViewTextBoxColumn.Index).Value)).Cells(f.WartoscDataGridViewTextBoxColumn.Index)
+                                           grid.BeginEdit(True)
+                                           grid.EditingControl.Text = "/var/tmp"
+                                           Ui.AnswerMessageBox(DialogResult.Yes)
+                                           f.Close()
+                                       End Sub)
+        main.KonfiguracjaAplikacjiToolStripMenuItem.PerformClick()
+        Assert.Equal("/var/tmp", Database.Scalar("Select wartosc From TKonfiguracja Where klucz = @p0", "Export\Import do XML"))
 
         Ui.OnForm(Of frmSlownikSrodkaTrwalego)(Sub(f)
                                                    Dim dictionaries As DataTable = CType(f.grdDictionaries.DataSource, DataTable)
@@ -115,10 +132,20 @@ Public Class ModuleTests
                                                    entry("nazwa") = "Czerwony"
                                                    entries.Rows.Add(entry)
                                                    f.btSave.PerformClick()
+                                                   ' One entry deleted and one added, saved together.
+                                                   entries.Rows(0).Delete()
+                                                   entry = entries.NewRow()
+                                                   entry("nazwa") = "Zielony"
+                                                   entries.Rows.Add(entry)
+                                                   f.btSave.PerformClick()
                                                    f.Close()
                                                End Sub)
-        main.ShowPermanentAssetsDicForm()
-        Assert.Equal("Kolor", Database.Scalar("Select s.nazwa From TSlowniki s Join TSlownikiWiersze w On w.id_slownik = s.id_slownik Where w.nazwa = 'Czerwony'"))
+        Using boxes As New Ui.MessageBoxes
+            main.ShowPermanentAssetsDicForm()
+            Assert.Empty(boxes.Texts)
+        End Using
+        Assert.Equal("Kolor", Database.Scalar("Select s.nazwa From TSlowniki s Join TSlownikiWiersze w On w.id_slownik = s.id_slownik Where w.nazwa = 'Zielony'"))
+        Assert.Equal(0, CInt(Database.Scalar("Select count(*) From TSlownikiWiersze Where nazwa = 'Czerwony'")))
 
         ' A String parameter takes its value in the string column only, typed as a user does.
         Dim dateEdited As Boolean = True
@@ -180,14 +207,28 @@ Public Class ModuleTests
     <Fact>
     Public Sub DatabaseConnectionsAreAddedDeletedAndTheChosenOneIsSaved()
         Dim main As WinSigmaEST = Database.MainWindow()
+        ' With no connection configured, OK chooses nothing and the list stays open.
+        Dim none As New frmDataBaseConnection(main) With {.DictionaryOfDataBaseConnections = New Dictionary(Of String, ItemListXML)}
+        none.Show()
+        none.btnOK.PerformClick()
+        Assert.True(none.Visible)
+        none.Close()
         Dim counts As New List(Of Integer)
+        Dim renamed As String = ""
         Ui.OnForm(Of frmKonfiguracja)(Sub(f)
                                           f.BtnAdd.PerformClick()
+                                          ' Choosing while an add is pending does nothing.
+                                          f.btnWybierz.PerformClick()
                                           f.tbServer.Text = "127.0.0.1,14331"
                                           f.tbDataBase.Text = "archiwum"
                                           f.BtnAdd.PerformClick()
                                           counts.Add(f.lbDataBaseList.Items.Count)
                                           f.lbDataBaseList.SelectedIndex = 1
+                                          ' The list names an entry by its edited database.
+                                          f.ActiveControl = f.tbDataBase
+                                          f.tbDataBase.Text = "archiwum2"
+                                          f.ActiveControl = f.lbDataBaseList
+                                          renamed = CType(f.lbDataBaseList.Items(1), KeyValuePair(Of String, ItemListXML)).Key
                                           f.btnDel.PerformClick()
                                           counts.Add(f.lbDataBaseList.Items.Count)
                                           f.lbDataBaseList.SelectedIndex = 0
@@ -199,6 +240,7 @@ Public Class ModuleTests
                                       End Sub)
         main.ĄczenieZBazaDanychToolStripMenuItem.PerformClick()
         Assert.Equal({2, 1}, counts)
+        Assert.Equal("archiwum2 (127.0.0.1,14331)", renamed)
         Assert.Equal(1, New ConfigXML("winsrtcnf.xml").GetSections("database").Count)
         Assert.Equal(ConnectionState.Open, SigmaEST.GetSqlConnection().State)
         Assert.Equal(Database.TestYear, main.GetBalancePeriod)

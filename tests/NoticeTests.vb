@@ -9,6 +9,8 @@ Public Class NoticeTests
     <Fact>
     Public Sub NoticeIsSentByMailAndStoredAsSent()
         Database.MainWindow()
+        ' A place whose name was cleared.
+        Database.Scalar("Update TParametrySystemu Set wartosc_s = Null Where nazwa = 'Nazwa' And funkcjonalnosc = 'Place'")
         Dim form As New frmUwagi
         form.Show()
         form.rtbNotices.Text = "Prosze dodac raport zbiorczy"

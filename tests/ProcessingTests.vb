@@ -46,6 +46,11 @@ Public Class ProcessingTests
         Database.Scalar("Exec EST_UtworzOkresBilansowy @p0, 1", 2035)
         Dim form As New frmPrzeniesienieBo(main)
         form.Show()
+        form.cmbBalancePeriodsTo.SelectedValue = form.cmbBalancePeriodsFrom.SelectedValue
+        Using boxes As New Ui.MessageBoxes
+            form.btCreate.PerformClick()
+            Assert.Contains("powinno być mniejsze", boxes.Texts.Single)
+        End Using
         form.cmbBalancePeriodsTo.SelectedValue = 2035
         Ui.AnswerMessageBox(DialogResult.OK)
         form.btCreate.PerformClick()

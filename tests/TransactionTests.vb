@@ -17,6 +17,19 @@ Public Class TransactionTests
     Public Sub DocumentsAreNumberedSavedFilteredEditedAndDeleted()
         Dim main As WinSigmaEST = Database.MainWindow()
         Dim assetId As Integer = Database.AddAsset("T", 1)
+        Database.AddAsset("T", 2)
+        ' Enter on a row above the last one picks that row.
+        Dim picked As Integer = -1
+        Dim choosing As New frmSrodkiTrwaleWybor(Database.TestYear)
+        Ui.OnForm(Of frmSrodkiTrwaleWybor)(Sub(picker)
+                                               Dim grid As DataGridView = picker.grdPernamentAssets
+                                               grid.Focus()
+                                               grid.CurrentCell = grid.Rows(0).Cells(1)
+                                               picked = CInt(grid.Rows(0).Cells("id_srodek_trwaly").Value)
+                                               Process.Start("xdotool", "key Return")
+                                           End Sub)
+        choosing.ShowDialog()
+        Assert.Equal(picked, choosing.GetCurrentPernamentAssetsId)
         Dim form As New frmTransakcje(main, 1)
         form.Show()
         form.cmbType.SelectedIndex = 1

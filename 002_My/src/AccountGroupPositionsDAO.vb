@@ -5,6 +5,17 @@
 ''' </summary>
 Public Class AccountGroupPositionsDAO
 
+    Implements IDataSet
+
+    Public Property DataSet() As System.Data.DataSet Implements IDataSet.DataSet
+        Get
+            Return Me.AccountGroupPositionsDS
+        End Get
+        Set(ByVal value As System.Data.DataSet)
+            Me.AccountGroupPositionsDS = value
+        End Set
+    End Property
+
     Private AccountGroupPositionsDA As SqlClient.SqlDataAdapter
     Private AccountGroupPositionsDS As DataSet
     Private CommandSql As SqlClient.SqlCommand

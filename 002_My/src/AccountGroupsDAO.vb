@@ -4,6 +4,17 @@
 ''' </summary>
 Public Class AccountGroupsDAO
 
+    Implements IDataSet
+
+    Public Property DataSet() As System.Data.DataSet Implements IDataSet.DataSet
+        Get
+            Return Me.AccountGroupsDS
+        End Get
+        Set(ByVal value As System.Data.DataSet)
+            Me.AccountGroupsDS = value
+        End Set
+    End Property
+
     Private AccountGroupsDA As SqlClient.SqlDataAdapter
     Private AccountGroupsDS As DataSet
     Private CommandSql As SqlClient.SqlCommand

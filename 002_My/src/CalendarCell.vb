@@ -42,7 +42,7 @@ Public Class CalendarCell
 
     Public Overrides ReadOnly Property DefaultNewRowValue() As Object
         Get
-            Return ""
+            Return DBNull.Value
         End Get
     End Property
 

@@ -125,9 +125,9 @@ Public Class ClassificatorsDAO
     End Function
 
     Public Function GetDataTableWithAllRecord() As DataTable
-        Dim t As DataTable = ClassificatorsDS.Tables("TKlasyfikatory")
+        Dim t As DataTable = ClassificatorsDS.Tables("TKlasyfikatory").Copy()
         Dim row As DataRow = t.NewRow()
-        row("") = DBNull.Value
+        row("id_klasyfikator") = DBNull.Value
         t.Rows.InsertAt(row, 0)
         Return t
     End Function

@@ -139,7 +139,7 @@ Public Class DictionaryDAO
     ''' </summary>
     Sub SaveRowDictionaryChanges(ByVal id As Integer)
         For Each row As DataRow In DictionaryDS.Tables("TSlownikiWiersze").Rows
-            If (row("id_slownik") Is DBNull.Value And row.RowState = DataRowState.Added) Then
+            If (row.RowState = DataRowState.Added AndAlso row("id_slownik") Is DBNull.Value) Then
                 row("id_slownik") = id
             End If
         Next
@@ -205,7 +205,7 @@ Public Class DictionaryDAO
     ''' </summary>
     Sub SaveEmpDictionaryChanges(ByVal empId As Integer)
         For Each row As DataRow In DictionaryDS.Tables("TSlownikiSrodkaTrwalego").Rows
-            If (row("id_srodek_trwaly") Is DBNull.Value And row.RowState = DataRowState.Added) Then
+            If (row.RowState = DataRowState.Added AndAlso row("id_srodek_trwaly") Is DBNull.Value) Then
                 row("id_srodek_trwaly") = empId
             End If
         Next

@@ -237,11 +237,11 @@ Public Class PeriodsDAO
 
     Public Function GetDataTableWithNull() As DataTable
         Dim dtTemporary As DataTable
-        dtTemporary = PeriodDS.Tables("TOkresy")
+        dtTemporary = PeriodDS.Tables("TOkresy").Copy()
 
         ' Values go by column position in the select result: id_okres DBNull, id_okres_bilansowy
-        ' -1, nazwa_okresu "JW", miesiac -1, zamkniety 0. The row joins the live table as Added,
-        ' so each call adds one more, and SaveChanges would send it as an insert.
+        ' -1, nazwa_okresu "JW", miesiac -1, zamkniety 0. The row goes into a copy of the table,
+        ' so the live table and SaveChanges never see it.
         dtTemporary.Rows.Add(New Object() {DBNull.Value, -1, "JW", -1, 0})
 
         Return dtTemporary

@@ -34,7 +34,7 @@ Public Class PermanentAssetsDAO
            ' most one period: with none no rows come back, with more the query fails.
            Dim SQL As String = "Select * From TSrodkiTrwale Where id_okres_bilansowy = ( Select id_okres_bilansowy From TOkresyBilansowe Where rok = @rok ) " & _
            " And " & _
-           "klrst = IsNull(@klrst, klrst) And (id_klasyfikator_typ_amortyzacji = IsNull(@id_klasyfikator_typ_amortyzacji,IsNull(id_klasyfikator_typ_amortyzacji,-1))) " & _
+           "klrst = IsNull(@klrst, klrst) And (isnull(id_klasyfikator_typ_amortyzacji,-1) = IsNull(@id_klasyfikator_typ_amortyzacji,IsNull(id_klasyfikator_typ_amortyzacji,-1))) " & _
            " And (isnull(id_klasyfikator_osoba_odpowiedzialna,-1) = IsNull(@id_klasyfikator_osoba_odpowiedzialna, IsNull(id_klasyfikator_osoba_odpowiedzialna,-1))) " & _
            " And (isnull(id_klasyfikator_przeznaczenia,-1) = IsNull(@id_klasyfikator_przeznaczenia, IsNull(id_klasyfikator_przeznaczenia,-1)))" & _
            " And (isnull(id_klasyfikator_sposob_wykorzystania,-1) = IsNull(@id_klasyfikator_sposob_wykorzystania, IsNull(id_klasyfikator_sposob_wykorzystania,-1))) " & _
@@ -226,7 +226,7 @@ Public Class PermanentAssetsDAO
        Dim result As DataRow = Nothing
 
        For Each row As DataRow In PermanentAssetsDS.Tables("TSrodkiTrwale").Rows
-           If (row("id_srodek_trwaly") = id) Then
+           If (Not IsDBNull(row("id_srodek_trwaly")) AndAlso row("id_srodek_trwaly") = id) Then
                result = row
                Exit For
            End If
@@ -238,11 +238,11 @@ Public Class PermanentAssetsDAO
 
    ''' <summary>
    ''' Returns DataRow() from DataTable.Select. An empty krst or -1 leaves out that condition.
-   ''' Example: krst "3", number 15, person -1 gives "klrst = 3 and numer_inwentarzowy = 15". An
+   ''' Example: krst "3", number 15, person -1 gives "klrst = '3' and numer_inwentarzowy = 15". An
    ''' empty filter returns every current row.
    ''' </summary>
    Public Function GetDataTable(ByVal id_osoba As Integer, ByVal krst As String, ByVal numer_inwentarzowy As Integer)
-       Dim filter As String = IIf(String.IsNullOrEmpty(krst), "", "klrst = " + krst)
+       Dim filter As String = IIf(String.IsNullOrEmpty(krst), "", "klrst = '" + krst.Replace("'", "''") + "'")
        filter += IIf(String.IsNullOrEmpty(filter) Or numer_inwentarzowy = -1, "", " and ")
        filter += IIf(String.IsNullOrEmpty(numer_inwentarzowy) Or numer_inwentarzowy = -1, "", "numer_inwentarzowy = " + numer_inwentarzowy.ToString)
        filter += IIf(String.IsNullOrEmpty(filter) Or id_osoba = -1, "", " and ")

@@ -158,7 +158,7 @@ Public Class SystemParametersDAO
         For Each row As DataRow In dsSystemParams.Tables("TParametrySystemu").Rows
             If (parameter.Equals(row("nazwa").ToString, StringComparison.CurrentCultureIgnoreCase) AndAlso _
                 functionality.Equals(row("funkcjonalnosc").ToString, StringComparison.CurrentCultureIgnoreCase)) Then
-                Return (row("wartosc_s"))
+                Return If(row.IsNull("wartosc_s"), Nothing, row("wartosc_s"))
             End If
         Next
         Return Nothing

@@ -80,6 +80,7 @@ Public Class XmlManager
         Catch two As Exception
             ExceptionHandling(two)
         End Try
+        Return result
     End Function
     ''' <summary>
     ''' Returns "" when the dialog is cancelled. The whole file is read into memory.

@@ -371,24 +371,28 @@ Partial Public Class frmAplikacja
         ' EmployersBindingSource.Position.
         IsNavigationAction = True
         FirstRecord()
+        IsNavigationAction = False
     End Sub
 
 
     Private Sub BindingNavigatorMovePreviousItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BindingNavigatorMovePreviousItem.Click
         IsNavigationAction = True
         PreviousRecord()
+        IsNavigationAction = False
     End Sub
 
 
     Private Sub BindingNavigatorMoveNextItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BindingNavigatorMoveNextItem.Click
         IsNavigationAction = True
         NextRecord()
+        IsNavigationAction = False
     End Sub
 
 
     Private Sub BindingNavigatorMoveLastItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BindingNavigatorMoveLastItem.Click
         IsNavigationAction = True
         LastRecord()
+        IsNavigationAction = False
     End Sub
 
     Private Sub grdPernamentAssets_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdPernamentAssets.CellEnter

@@ -31,8 +31,9 @@ Public Class frmDataBaseConnection
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        ' idx holds the key of the last selected list item and starts empty, so this lookup relies
-        ' on a selection having been made.
+        ' idx holds the key of the last selected list item and starts empty; with nothing selected
+        ' the dialog stays open.
+        If Not dic.ContainsKey(idx) Then Exit Sub
         SetChoosedDataBaseConnection(dic(idx))
         Me.Close()
     End Sub

@@ -62,17 +62,26 @@ Public Class frmKonfiguracja
     ''' <summary>
     ''' With integrated security checked, the entry is stored with IntegratedSec "SSPI" and an empty
     ''' user and password. An empty or unknown key changes nothing, which keeps a pending add from
-    ''' overwriting an entry.
+    ''' overwriting an entry. A changed database or server moves the entry to its new key, unless
+    ''' another entry has that key.
     ''' </summary>
     Private Sub SetDictionary(ByVal iKey As String)
         If dic.Count > 0 Then
             If dic.ContainsKey(iKey) Then
                 Dim item As ItemListXML = dic(iKey)
+                Dim key As String = tbDataBase.Text & " (" & tbServer.Text & ")"
+                If key <> iKey AndAlso CheckIfExists() Then Exit Sub
                 item.DataBase = tbDataBase.Text
                 item.Server = tbServer.Text
                 item.IntegratedSec = IIf(cbIS.Checked, "SSPI", "")
                 item.User = IIf(cbIS.Checked, "", tbUser.Text)
                 item.Passwd = IIf(cbIS.Checked, "", tbPasswd.Text)
+                If key <> iKey Then
+                    dic.Remove(iKey)
+                    dic.Add(key, item)
+                    SetListBoxes()
+                    lbDataBaseList.SelectedIndex = dic.Keys.ToList.IndexOf(key)
+                End If
             End If
         End If
     End Sub
@@ -273,7 +282,7 @@ Public Class frmKonfiguracja
 
         For Each key As String In dic.Keys
             If dic(key).DataBase + " (" + dic(key).Server + ")" = chk Then
-                If dic(chk).User = SigmaEST.DBConnectionProp.UserProp Or dic(chk).Passwd = SigmaEST.DBConnectionProp.PasswdProp Then
+                If dic(key).User = SigmaEST.DBConnectionProp.UserProp Or dic(key).Passwd = SigmaEST.DBConnectionProp.PasswdProp Then
                     Return True
                 Else
                     Return False
@@ -314,6 +323,7 @@ Public Class frmKonfiguracja
     ''' when the connection is not Closed. On first run the main window is not shown from here.
     ''' </summary>
     Private Sub btnWybierz_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWybierz.Click
+        If Not dic.ContainsKey(idx) Then Exit Sub
         SigmaEST.DBConnectionProp.ChangeConfigurationDB(dic.Item(idx))
         SigmaEST.SetChoosedDataBaseConnection(dic.Item(idx))
         winsigma.SetGlobalText(" " & "(Serwer: " & SigmaEST.ItemListXmlProp.Server & " Baza danych: " & SigmaEST.ItemListXmlProp.DataBase & ")")

@@ -41,6 +41,8 @@ Public Class frmKonta
     Private Sub btCancel_Click(sender As System.Object, e As System.EventArgs) Handles btCancel.Click
         Dim listDataSet As New List(Of IDataSet)
         listDataSet.Add(Me.DAOAccounts)
+        listDataSet.Add(Me.DAOAccountGroups)
+        listDataSet.Add(Me.DAOAccountGroupPositions)
 
         If Me.isAccepted1 Then
             ' Escape also lands here, because btCancel is the form's CancelButton. Close() below
@@ -219,6 +221,8 @@ Public Class frmKonta
 
         Dim listDataSet As New List(Of IDataSet)
         listDataSet.Add(Me.DAOAccounts)
+        listDataSet.Add(Me.DAOAccountGroups)
+        listDataSet.Add(Me.DAOAccountGroupPositions)
 
         ' A close from the title bar or Alt+F4 arrives here with isAccepted1 True and asks the
         ' usual question. A declined answer restores both flags so the next attempt asks again.
@@ -246,14 +250,18 @@ Public Class frmKonta
         ' Switching to the positions tab commits groups and accounts first, so rows added on the
         ' other tabs get stored values before they are offered in the position combo boxes.
         If e.TabPage.Name = Me.tpPositions.Name Then
-            Dim balance_period_value As Integer = Me.MainAppWnd.GetBalancePeriod
-            Dim balance_period_id As Integer = Me.DAOBalancePeriod.GetBalancePeriodId(balance_period_value)
-            Me.DAOAccountGroups.SaveChanges(balance_period_id)
-            Me.DAOAccountGroups.RefreshDataSet()
-            Me.DAOAccounts.SaveChanges(balance_period_id)
-            Me.DAOAccounts.RefreshDataSet()
-            Me.DAOAccountGroupPositions.SaveChanges()
-            Me.DAOAccountGroupPositions.RefreshDataSet()
+            Try
+                Dim balance_period_value As Integer = Me.MainAppWnd.GetBalancePeriod
+                Dim balance_period_id As Integer = Me.DAOBalancePeriod.GetBalancePeriodId(balance_period_value)
+                Me.DAOAccountGroups.SaveChanges(balance_period_id)
+                Me.DAOAccountGroups.RefreshDataSet()
+                Me.DAOAccounts.SaveChanges(balance_period_id)
+                Me.DAOAccounts.RefreshDataSet()
+                Me.DAOAccountGroupPositions.SaveChanges()
+                Me.DAOAccountGroupPositions.RefreshDataSet()
+            Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+            End Try
         End If
 
     End Sub

@@ -184,6 +184,7 @@ Public Class frmOkresBilansowy
 
             Catch ex As Exception
                 MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Sigma Ewidencja Środków Trwałych")
+                Exit Sub
             End Try
 
             Me.Close()
@@ -208,10 +209,10 @@ Public Class frmOkresBilansowy
     End Sub
 
     ''' <summary>
-    ''' Enter runs the same path as the Set button.
+    ''' Enter runs the same path as the Set button, while that button is enabled.
     ''' </summary>
     Private Sub cmbBalancePeriods_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbBalancePeriods.KeyDown
-        If e.KeyData = Keys.Enter Then
+        If e.KeyData = Keys.Enter AndAlso btSet.Enabled Then
             Me.btSave_Click(sender, e)
         End If
     End Sub

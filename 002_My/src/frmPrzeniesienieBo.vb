@@ -90,8 +90,8 @@ Public Class frmPrzeniesienieBo
 
     Private Sub btCreate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btCreate.Click
         Try
-            ' Equal years pass; only a From year later than the To year is rejected.
-            If cmbBalancePeriodsFrom.SelectedValue > cmbBalancePeriodsTo.SelectedValue Then
+            ' A From year equal to or later than the To year is rejected.
+            If cmbBalancePeriodsFrom.SelectedValue >= cmbBalancePeriodsTo.SelectedValue Then
                 MsgBox("Pole ""Z okresu bilansowego"" powinno być mniejsze od pola ""Do okresu bilansowego"" ", MsgBoxStyle.OkOnly, "Sigma Ewidencja Środków Trwałych")
                 Exit Sub
             End If

@@ -356,21 +356,25 @@ Partial Public Class frmSrodkiTrwaleWybor
     Private Sub BindingNavigatorMoveFirstItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BindingNavigatorMoveFirstItem.Click
         IsNavigationAction = True
         FirstRecord()
+        IsNavigationAction = False
     End Sub
 
     Private Sub BindingNavigatorMovePreviousItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BindingNavigatorMovePreviousItem.Click
         IsNavigationAction = True
         PreviousRecord()
+        IsNavigationAction = False
     End Sub
 
     Private Sub BindingNavigatorMoveNextItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BindingNavigatorMoveNextItem.Click
         IsNavigationAction = True
         NextRecord()
+        IsNavigationAction = False
     End Sub
 
     Private Sub BindingNavigatorMoveLastItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BindingNavigatorMoveLastItem.Click
         IsNavigationAction = True
         LastRecord()
+        IsNavigationAction = False
     End Sub
 
     ''' <summary>
@@ -379,7 +383,8 @@ Partial Public Class frmSrodkiTrwaleWybor
     ''' the binding source, except when the move came from a navigator button.
     ''' </summary>
     Private Sub grdPernamentAssets_CellEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdPernamentAssets.CellEnter
-
+        ' Once chosen the id stays: Mono's grid still moves on an Enter that KeyDown marked handled.
+        If isChoosen Then Return
         rowEmployersIndex = e.RowIndex
         If grdPernamentAssets.Rows(e.RowIndex) IsNot Nothing Then
             If grdPernamentAssets.Rows(e.RowIndex).Cells.Count > 1 Then
@@ -451,6 +456,7 @@ Partial Public Class frmSrodkiTrwaleWybor
     Private Sub grdPernamentAssets_KeyDown(sender As Object, e As KeyEventArgs) Handles grdPernamentAssets.KeyDown
         ' Only a plain Enter confirms; Enter with a modifier key does not match KeyData.
         If e.KeyData = Keys.Enter Then
+            e.Handled = True
             CloseApp(True)
         End If
     End Sub

@@ -36,19 +36,22 @@ Public Class frmkonfiguracja2
 
     Private Sub FormKonfiguracja_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
+        ' Validate and EndEdit push the edit still open in the grid into the row, so that it counts
+        ' as a change and Update writes it too. Mono's Validate does nothing, so the grid ends its
+        ' edit itself.
+        Me.Validate()
+        Me.KonfiguracjaDataGridView.EndEdit()
+        Me.TKonfiguracjaBindingSource.EndEdit()
         ' Only edited rows count here, since the grid allows no adding or deleting, so the prompt
         ' appears only after existing values change.
         If (Me.DataSetWspolne.HasChanges(DataRowState.Modified)) Then
             If MessageBox.Show("Zapisać zmiany ?", "Zapisywanie", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
                 Try
-                    ' Validate and EndEdit push the edit still open in the grid into the row, so
-                    ' that Update writes it too.
-                    Me.Validate()
-                    Me.TKonfiguracjaBindingSource.EndEdit()
                     Me.TKonfiguracjaTableAdapter.Update(Me.DataSetWspolne.TKonfiguracja)
 
                 Catch ex As Exception
                     MessageBox.Show("Wystąpił problem z zapisem danych! " & ex.Message)
+                    e.Cancel = True
                 End Try
 
 
