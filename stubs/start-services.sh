@@ -8,8 +8,13 @@ root=$(cd "$(dirname "$0")/.." && pwd)
 log=${TMPDIR:-/tmp}/sigmaest-services
 mkdir -p "$log"
 
-# A socket lock file left by a server of an earlier boot stops the start when another process has its PID now.
-pg_ctlcluster 15 main status >/dev/null 2>&1 || rm -f /var/run/postgresql/.s.PGSQL.5432.lock
+# Lock files left by a server of an earlier boot stop the start when another process has their PID now:
+# each is kept only while its PID runs the server program.
+for lock in /var/run/postgresql/.s.PGSQL.5432.lock /var/lib/postgresql/15/main/postmaster.pid; do
+  if [ -f "$lock" ] && ! grep -qa bin/postgres /proc/"$(head -n1 "$lock")"/cmdline 2>/dev/null; then
+    rm -f "$lock"
+  fi
+done
 pg_ctlcluster 15 main start 2>/dev/null || true
 for i in $(seq 30); do runuser -u postgres -- pg_isready -q && break; sleep 1; done
 psql_admin() { runuser -u postgres -- psql -v ON_ERROR_STOP=1 -qAt "$@"; }
