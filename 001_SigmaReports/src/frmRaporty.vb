@@ -100,38 +100,38 @@ Public Class frmRaporty
             Me.OtherReportsNode = Me.tvReports.Nodes.Add("O", "Raporty Pozostałe", "folder", "folder_explore")
 
             If Not Me.LocalReportDir Is Nothing Then
-                Me.LoadLocalReprotsUnderDirectory()
+                Me.LoadLocalReportsUnderDirectory()
             End If
             If Not Me.OthersReportDir Is Nothing Then
-                Me.LoadOthersReprotsUnderDirectory()
+                Me.LoadOthersReportsUnderDirectory()
             End If
             If Not Me.ConfigFilePath Is Nothing Then
 
-                Dim ReportsLocalConfig As ConfigXML = Me.ReportConfigXml.GetSection("reports")
+                Dim ReportsConfig As ConfigXML = Me.ReportConfigXml.GetSection("reports")
 
 
-                If Not ReportsLocalConfig.GetSection("showLocalReports") Is Nothing Then
-                    Dim tempValue As String = ReportsLocalConfig.GetSection("showLocalReports").GetValue
-                    If "N".Equals(tempValue.ToUpper) Then
+                If Not ReportsConfig.GetSection("showLocalReports") Is Nothing Then
+                    Dim tempValue As String = ReportsConfig.GetSection("showLocalReports").GetValue
+                    If NO.Equals(tempValue.ToUpper) Then
                         ShowLocalReportNode = False
                     End If
                 End If
-                If Not ReportsLocalConfig.GetSection("showRemoteReports") Is Nothing Then
-                    Dim tempValue As String = ReportsLocalConfig.GetSection("showRemoteReports").GetValue
-                    If "N".Equals(tempValue.ToUpper) Then
+                If Not ReportsConfig.GetSection("showRemoteReports") Is Nothing Then
+                    Dim tempValue As String = ReportsConfig.GetSection("showRemoteReports").GetValue
+                    If NO.Equals(tempValue.ToUpper) Then
                         ShowRemoteReportNode = False
                     End If
                 End If
-                If Not ReportsLocalConfig.GetSection("showOtherReports") Is Nothing Then
+                If Not ReportsConfig.GetSection("showOtherReports") Is Nothing Then
 
-                    Dim tempValue As String = ReportsLocalConfig.GetSection("showOtherReports").GetValue
-                    If "N".Equals(tempValue.ToUpper) Then
+                    Dim tempValue As String = ReportsConfig.GetSection("showOtherReports").GetValue
+                    If NO.Equals(tempValue.ToUpper) Then
                         ShowOtherReportNode = False
                     End If
                 End If
 
-                If Not ReportsLocalConfig.GetSection("reportServer") Is Nothing Then
-                    Me.ReportServerUrl = ReportsLocalConfig.GetSection("reportServer").GetValue
+                If Not ReportsConfig.GetSection("reportServer") Is Nothing Then
+                    Me.ReportServerUrl = ReportsConfig.GetSection("reportServer").GetValue
                 End If
 
                 Me.LoadReportsFromXml()
@@ -151,29 +151,29 @@ Public Class frmRaporty
     End Sub
 
     Private Sub LoadReportsFromXml()
-        Dim ReportsLocalConfig As ConfigXML = Me.ReportConfigXml.GetSection("reports")
-        Dim reportList As ArrayList = ReportsLocalConfig.GetSections("report")
+        Dim ReportsConfig As ConfigXML = Me.ReportConfigXml.GetSection("reports")
+        Dim reportList As ArrayList = ReportsConfig.GetSections("report")
         For Each ReportConfig As ConfigXML In reportList
             Dim reportName As String = ReportConfig.GetSection("name").GetValue
             Dim reportType As String = ReportConfig.GetSection("type").GetValue
             Dim reportPath As String = ReportConfig.GetSection("path").GetValue
             Dim report As SigmaReport
 
-            If reportType = "Local" Then
+            If reportType = LOCAL_REPORT Then
                 report = New SigmaReport(reportType, reportName, reportPath, Me.Connection)
                 report.LoadDefinition()
                 If Me.ShowLocalReportNode Then
                     Me.LocalReportsNode.Nodes.Add(Me.LocalReportsList.Count.ToString, report.GetReportName, "report", "report")
                 End If
                 Me.LocalReportsList.Add(report)
-            ElseIf reportType = "Remote" Then
+            ElseIf reportType = REMOTE_REPORT Then
 
                 report = New SigmaReport(reportType, reportName, reportPath, Me.Connection)
                 If Me.ShowRemoteReportNode Then
                     Me.RemoteReportsNode.Nodes.Add(Me.RemoteReportsList.Count.ToString, report.GetReportName, "report", "report")
                 End If
                 Me.RemoteReportsList.Add(report)
-            ElseIf reportType = "Other" Then
+            ElseIf reportType = OTHER_REPORT Then
 
                 report = New SigmaReport(reportType, reportName, reportPath, Me.Connection)
                 If Me.ShowOtherReportNode Then
@@ -184,14 +184,14 @@ Public Class frmRaporty
             End If
         Next
     End Sub
-    Private Sub LoadLocalReprotsUnderDirectory()
+    Private Sub LoadLocalReportsUnderDirectory()
 
         Dim FilesColl As System.Collections.ObjectModel.ReadOnlyCollection(Of String)
         FilesColl = My.Computer.FileSystem.GetFiles(Me.LocalReportDir, Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, "*.rdl")
-        For Each digitName As String In FilesColl
-            Dim DigitShortName As String = My.Computer.FileSystem.GetName(digitName)
+        For Each filePath As String In FilesColl
+            Dim fileName As String = My.Computer.FileSystem.GetName(filePath)
 
-            Dim LocalReportDef As New SigmaReport("Local", DigitShortName, digitName, Connection)
+            Dim LocalReportDef As New SigmaReport(LOCAL_REPORT, fileName, filePath, Connection)
             LocalReportDef.LoadDefinition()
 
             Me.LocalReportsNode.Nodes.Add(Me.LocalReportsList.Count.ToString, LocalReportDef.GetReportName, "report", "report")
@@ -199,24 +199,22 @@ Public Class frmRaporty
         Next
 
     End Sub
-    Private Sub LoadOthersReprotsUnderDirectory()
+    Private Sub LoadOthersReportsUnderDirectory()
         Dim FilesColl As System.Collections.ObjectModel.ReadOnlyCollection(Of String)
         FilesColl = My.Computer.FileSystem.GetFiles(Me.OthersReportDir, Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, "*.rdl")
-        For Each digitName As String In FilesColl
-            Dim DigitShortName As String = My.Computer.FileSystem.GetName(digitName)
+        For Each filePath As String In FilesColl
+            Dim fileName As String = My.Computer.FileSystem.GetName(filePath)
 
-            Dim LocalReportDef As New SigmaReport("Other", DigitShortName, digitName, Connection)
-            LocalReportDef.LoadDefinition()
+            Dim OtherReportDef As New SigmaReport(OTHER_REPORT, fileName, filePath, Connection)
+            OtherReportDef.LoadDefinition()
 
-            Me.OtherReportsNode.Nodes.Add(Me.OtherReportsList.Count.ToString, LocalReportDef.GetReportName, "report", "report")
-            Me.OtherReportsList.Add(LocalReportDef)
+            Me.OtherReportsNode.Nodes.Add(Me.OtherReportsList.Count.ToString, OtherReportDef.GetReportName, "report", "report")
+            Me.OtherReportsList.Add(OtherReportDef)
         Next
     End Sub
 
 
     Private Sub btPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btPreview.Click
-        Dim reportParams As New List(Of Microsoft.Reporting.WinForms.ReportParameter)
-
         Dim frmPodgladRaportu As frmPodgladRaportu
 
         If Me.LocalSelectedIndex = -1 And Me.RemoteSelectedIndex = -1 And Me.OtherSelectedIndex = -1 Then
