@@ -22,11 +22,11 @@ Public Class frmPodgladRaportu
             ParameterList = New List(Of ReportParameter)
 
             Me.ReportPath = path
-            ReportType = "Local"
+            ReportType = LOCAL_REPORT
             ShowParameterForm = True
 
             ' Me.Name is passed only after InitializeComponent has set it to "frmPodgladRaportu".
-            CurrentReport = New SigmaReport("Local", Me.Name, path, Me.ReportConnection)
+            CurrentReport = New SigmaReport(LOCAL_REPORT, Me.Name, path, Me.ReportConnection)
             CurrentReport.LoadDefinition()
         Catch ex As Exception
             ' The form is still constructed after this message, so CurrentReport may be Nothing
@@ -47,9 +47,9 @@ Public Class frmPodgladRaportu
         Me.ServerUrl = reportServerUrl
         Me.ShowParameterForm = True
         If Report.IsLocal Then
-            Me.ReportType = "Local"
+            Me.ReportType = LOCAL_REPORT
         Else
-            Me.ReportType = "Remote"
+            Me.ReportType = REMOTE_REPORT
         End If
 
     End Sub
@@ -58,15 +58,14 @@ Public Class frmPodgladRaportu
         Me.InitializeComponent()
 
         Me.CurrentReport = Report
-        Me.ServerUrl = ServerUrl
         Me.ReportConnection = Connection
         Me.ParameterList = New List(Of Microsoft.Reporting.WinForms.ReportParameter)
         Me.ReportPath = Report.GetPath
         Me.ShowParameterForm = True
         If Report.IsLocal Then
-            Me.ReportType = "Local"
+            Me.ReportType = LOCAL_REPORT
         Else
-            Me.ReportType = "Remote"
+            Me.ReportType = REMOTE_REPORT
         End If
 
     End Sub
@@ -77,13 +76,13 @@ Public Class frmPodgladRaportu
             ReportConnection = connection
 
             Me.ReportPath = path
-            Me.ReportType = "Local"
+            Me.ReportType = LOCAL_REPORT
             ' The caller's list instance is stored by reference, so later changes to it are seen
             ' at Load.
             Me.ParameterList = reportParameters
             Me.ShowParameterForm = False
 
-            CurrentReport = New SigmaReport("Local", Me.Name, path, ReportConnection)
+            CurrentReport = New SigmaReport(LOCAL_REPORT, Me.Name, path, ReportConnection)
             CurrentReport.LoadDefinition()
         Catch ex As Exception
             MsgBox("Wystąpił błąd podczas incializacji formatki frmPodgladRaportu : " & ex.Message, MsgBoxStyle.Exclamation)
@@ -96,7 +95,7 @@ Public Class frmPodgladRaportu
             ReportConnection = connection
 
             Me.ReportPath = path
-            Me.ReportType = "Local"
+            Me.ReportType = LOCAL_REPORT
             Dim repParams As New List(Of ReportParameter)
             For Each kvp As KeyValuePair(Of String, Object) In parameters
                 Dim paramName As String = kvp.Key
@@ -108,7 +107,7 @@ Public Class frmPodgladRaportu
             Me.ParameterList = repParams
             Me.ShowParameterForm = False
 
-            CurrentReport = New SigmaReport("Local", Me.Name, path, ReportConnection)
+            CurrentReport = New SigmaReport(LOCAL_REPORT, Me.Name, path, ReportConnection)
             CurrentReport.LoadDefinition()
         Catch ex As Exception
             MsgBox("Wystąpił błąd podczas incializacji formatki frmPodgladRaportu : " & ex.Message, MsgBoxStyle.Exclamation)
@@ -118,7 +117,7 @@ Public Class frmPodgladRaportu
     Private Sub frmPodgladRaportu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' ReportType holds only "Local" or "Remote", and the comparison is exact and
         ' case-sensitive.
-        If ReportType = "Remote" Then ' jesli pobieramy raport z serwera
+        If ReportType = REMOTE_REPORT Then ' jesli pobieramy raport z serwera
 
             LoadRemoteReport()
 
@@ -178,7 +177,6 @@ Public Class frmPodgladRaportu
             For Each ds As ReportDataSet In CurrentReport.GetDataSets
 
 
-                Dim reportDSAdapter As New System.Data.SqlClient.SqlDataAdapter()
                 Dim reportCommand As New System.Data.SqlClient.SqlCommand
                 reportCommand.Connection = ReportConnection
                 reportCommand.CommandTimeout = 180 ' maxymalne wykonywanie zapytania ustawione 180 sekund
@@ -240,7 +238,7 @@ Public Class frmPodgladRaportu
                 ' change to the dataset is included.
                 reportCommand.CommandText = ds.GetSql()
 
-                reportDSAdapter = New System.Data.SqlClient.SqlDataAdapter(reportCommand)
+                Dim reportDSAdapter As New System.Data.SqlClient.SqlDataAdapter(reportCommand)
                 Dim adapterDS = New System.Data.DataSet
 
                 reportDSAdapter.Fill(adapterDS)
@@ -256,7 +254,7 @@ Public Class frmPodgladRaportu
             Me.viewer.RefreshReport()
 
         Catch ex As Exception
-            MsgBox("Blad uruchomienia raportu " & ex.Message, MsgBoxStyle.Exclamation, "Reporty")
+            MsgBox("Blad uruchomienia raportu " & ex.Message, MsgBoxStyle.Exclamation, TITLE)
         End Try
     End Sub
 
@@ -290,12 +288,12 @@ Public Class frmPodgladRaportu
                     ' the report.
                     Dim val As String = InputBox("Podaj wartosc parametru " & param)
                     If val = "" Then
-                        MsgBox("Uruchomienie raportu jest niemożliwe bez wymaganego parametru", MsgBoxStyle.Exclamation, "Reporty")
+                        MsgBox("Uruchomienie raportu jest niemożliwe bez wymaganego parametru", MsgBoxStyle.Exclamation, TITLE)
                         Me.Close()
                         Exit Sub
                     End If
                     CurrentReport.SetReportParameterValue(param, val)
-                    paramList.Add(New ReportParameter(param, val.ToString))
+                    paramList.Add(New ReportParameter(param, val))
 
                 Else
                     paramList.Add(CurrentReport.GetReportParameter(param))
@@ -323,7 +321,7 @@ Public Class frmPodgladRaportu
                     Else
                         paramValue = InputBox("Podaj wartosc parametru " & Me.Name & " DataSet -a " & ds.GetName)
                         If paramValue = "" Then
-                            MsgBox("Uruchomienie raportu jest niemożliwe bez wymaganego parametru", MsgBoxStyle.Exclamation, "Reporty")
+                            MsgBox("Uruchomienie raportu jest niemożliwe bez wymaganego parametru", MsgBoxStyle.Exclamation, TITLE)
                             Me.Close()
                             Exit Sub
                         End If
@@ -344,7 +342,7 @@ Public Class frmPodgladRaportu
             ' refresh viewer.
             viewer.RefreshReport()
         Catch ex As Exception
-            MsgBox("Blad uruchomienia raportu " & ex.Message, MsgBoxStyle.Exclamation, "Reporty")
+            MsgBox("Blad uruchomienia raportu " & ex.Message, MsgBoxStyle.Exclamation, TITLE)
         End Try
     End Sub
 
