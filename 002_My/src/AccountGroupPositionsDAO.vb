@@ -63,7 +63,7 @@ Public Class AccountGroupPositionsDAO
             Me.AccountGroupPositionsDA.Fill(Me.AccountGroupPositionsDS, "TGrupyKontPozycje")
 
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
         End Try
 
     End Sub

@@ -68,7 +68,7 @@ Public Class AccountGroupsDAO
 
 
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
         End Try
 
     End Sub
@@ -96,7 +96,7 @@ Public Class AccountGroupsDAO
             Me.AccountGroupsDA.Update(Me.AccountGroupsDS, "TGrupyKont")
             Return True
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
             Return False
         End Try
 
@@ -119,7 +119,7 @@ Public Class AccountGroupsDAO
             Me.AccountGroupsDA.Update(Me.AccountGroupsDS, "TGrupyKont")
             Return True
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
             Return False
         End Try
 

@@ -68,7 +68,7 @@ Public Class AccountsDAO
             Me.AccountDS.Tables.Add(TKonta)
 
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
         End Try
 
     End Sub
@@ -93,7 +93,7 @@ Public Class AccountsDAO
             Me.AccountDA.Update(Me.AccountDS, "TKonta")
             Return True
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
             Return False
         End Try
     End Function
@@ -115,7 +115,7 @@ Public Class AccountsDAO
             Me.AccountDA.Update(Me.AccountDS, "TKonta")
             Return True
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
             Return False
         End Try
 

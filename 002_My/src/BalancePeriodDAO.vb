@@ -32,7 +32,7 @@ Public Class BalancePeriodDAO
             BalancePeriodDS = New DataSet
             BalancePeriodDA.Fill(BalancePeriodDS, "TOkresyBilansowe")
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
         End Try
 
     End Sub

@@ -29,7 +29,7 @@ Public Class BrandsDAO
             dsBrands = New DataSet
             daBrands.Fill(dsBrands, "TRodzaje")
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
         End Try
 
 

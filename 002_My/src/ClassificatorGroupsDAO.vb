@@ -31,7 +31,7 @@ Public Class ClassificatorGroupsDAO
             ClassificatorGroupsDS = New DataSet
             ClassificatorGroupsDA.Fill(ClassificatorGroupsDS, "TGrupyKlasyfikatorow")
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
         End Try
 
     End Sub

@@ -52,7 +52,7 @@ Public Class ClassificatorsDAO
             ClassificatorsDA.Fill(ClassificatorsDS, "TKlasyfikatory")
 
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
         End Try
     End Sub
 

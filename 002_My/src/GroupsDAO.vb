@@ -39,7 +39,7 @@ Public Class GroupsDAO
             daGroups.Fill(dsGroups, "TGrupy")
 
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
         End Try
     End Sub
 

@@ -49,7 +49,7 @@ Public Class NoticeDAO
             DANotice.Update(DSNotice, "TUwagi")
             Return True
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
             Return False
         End Try
     End Function

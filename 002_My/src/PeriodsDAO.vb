@@ -36,7 +36,7 @@ Public Class PeriodsDAO
             PeriodDA.Fill(PeriodDS, "TOkresy")
 
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
         End Try
     End Sub
 
@@ -73,7 +73,7 @@ Public Class PeriodsDAO
             PeriodDA.Fill(PeriodDS, "TOkresy")
 
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
         End Try
     End Sub
 
@@ -110,7 +110,7 @@ Public Class PeriodsDAO
             PeriodDA.Fill(PeriodDS, "TOkresy")
 
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
         End Try
     End Sub
 
@@ -144,7 +144,7 @@ Public Class PeriodsDAO
             PeriodDA.Fill(PeriodDS, "TOkresy")
 
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
         End Try
     End Sub
 
@@ -178,7 +178,7 @@ Public Class PeriodsDAO
             PeriodDA.Fill(PeriodDS, "TOkresy")
 
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
         End Try
     End Sub
 
@@ -217,7 +217,7 @@ Public Class PeriodsDAO
             PeriodDS.Clear()
             PeriodDA.Fill(PeriodDS, "TOkresy")
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
         End Try
     End Sub
 
@@ -227,7 +227,7 @@ Public Class PeriodsDAO
             ' failing row are already saved, and the caller cannot tell success from failure.
             PeriodDA.Update(PeriodDS, "TOkresy")
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
         End Try
     End Sub
 

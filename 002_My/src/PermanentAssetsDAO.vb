@@ -97,7 +97,7 @@ Public Class PermanentAssetsDAO
 
 
        Catch ex As Exception
-           MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+           MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
        End Try
    End Sub
 
@@ -109,7 +109,7 @@ Public Class PermanentAssetsDAO
            PermanentAssetsDS.Clear()
            PermanentAssetsDA.Fill(PermanentAssetsDS, "TSrodkiTrwale")
        Catch ex As Exception
-           MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+           MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
        End Try
    End Sub
 
@@ -169,7 +169,7 @@ Public Class PermanentAssetsDAO
            PermanentAssetsDS.Clear()
            PermanentAssetsDA.Fill(PermanentAssetsDS, "TSrodkiTrwale")
        Catch ex As Exception
-           MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+           MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
        End Try
    End Sub
 
@@ -182,7 +182,7 @@ Public Class PermanentAssetsDAO
            PermanentAssetsDA.Update(PermanentAssetsDS, "TSrodkiTrwale")
            Return True
        Catch ex As Exception
-           MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+           MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
            Return False
        End Try
    End Function
@@ -208,7 +208,7 @@ Public Class PermanentAssetsDAO
 
            Return True
        Catch ex As Exception
-           MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+           MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
            Return False
        End Try
    End Function
@@ -297,7 +297,7 @@ Public Class PermanentAssetsDAO
            ' This sends every pending change in the table, not only the deletion.
            PermanentAssetsDA.Update(PermanentAssetsDS, "TSrodkiTrwale")
        Catch ex As Exception
-           MsgBox("Nie można usunąć środka trwałego ponieważ istnieje w dokumentach w wybranym okresie bilansowym", MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+           MsgBox("Nie można usunąć środka trwałego ponieważ istnieje w dokumentach w wybranym okresie bilansowym", MsgBoxStyle.Exclamation, TITLE)
            Return False
        End Try
        Return True

@@ -40,7 +40,7 @@ Public Class PlacesDAO
             daPlaces.Fill(dsPlaces, "TMiejsca")
 
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
         End Try
 
     End Sub

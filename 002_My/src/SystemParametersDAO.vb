@@ -46,7 +46,7 @@ Public Class SystemParametersDAO
             daSystemParams.Fill(dsSystemParams, "TParametrySystemu")
 
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
         End Try
 
     End Sub

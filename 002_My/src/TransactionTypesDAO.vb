@@ -40,7 +40,7 @@ Public Class TransactionTypesDAO
             TransactionTypesDA.Fill(TransactionTypesDS, "TRodzajeTransakcji")
 
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
         End Try
     End Sub
 
@@ -83,7 +83,7 @@ Public Class TransactionTypesDAO
             TransactionTypesDA.Fill(TransactionTypesDS, "TRodzajeTransakcji")
 
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
         End Try
     End Sub
 

@@ -76,7 +76,7 @@ Implements IDataSet
         Catch ex As Exception
             ' Errors are only shown. The caller gets no signal, and TransactionsDS may still hold
             ' an earlier DataSet or Nothing.
-            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
         End Try
 
     End Sub
@@ -163,7 +163,7 @@ Implements IDataSet
             TransactionsDA.Fill(TransactionsDS, "TTransakcje")
 
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
         End Try
 
     End Sub
@@ -191,7 +191,7 @@ Implements IDataSet
                 nTheLastNumner = CInt(sqlCm.ExecuteScalar())
 
             Catch one As Exception
-                MsgBox(one.Message, MsgBoxStyle.OkOnly, "Sigma Ewidencja Środków Trwałych")
+                MsgBox(one.Message, MsgBoxStyle.OkOnly, TITLE)
             End Try
         Catch two As Exception
             ExceptionHandling(two)
@@ -221,7 +221,7 @@ Implements IDataSet
             TransactionsDA.Update(TransactionsDS, "TTransakcje")
             SaveChanges = True
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
             SaveChanges = False
         End Try
 
@@ -243,7 +243,7 @@ Implements IDataSet
             TransactionsDA.Update(TransactionsDS, "TTransakcje")
             SaveChanges = True
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
             SaveChanges = False
         End Try
     End Function
@@ -331,7 +331,7 @@ Implements IDataSet
             TransactionsDA.Fill(TransactionsDS, "TTransakcje")
 
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Sigma Ewidencja Środków Trwałych")
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, TITLE)
 
         End Try
 

@@ -237,7 +237,7 @@ Public Class WinSigmaEST
     Private Sub WinSigmaEDI_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
         'Rootowy formularz MDI aplikacji
-        Me.Text = "Sigma Ewidencja Środków Trwałych - " & wersjaProgramu
+        Me.Text = TITLE & " - " & wersjaProgramu
         ' Must run before the connection state check below, because it chooses the connection that
         ' SigmaEST.GetSqlConnection returns.
         ShowformDatabaseConnectionForm()
@@ -270,7 +270,7 @@ Public Class WinSigmaEST
 
     End Sub
     Public Sub SetGlobalText(ByVal str As String)
-        Me.Text = "Sigma Ewidencja Środków Trwałych - " & wersjaProgramu & str
+        Me.Text = TITLE & " - " & wersjaProgramu & str
     End Sub
 
     Public Sub ShowQuickForm()
@@ -485,7 +485,7 @@ Public Class WinSigmaEST
 
         If isAccepted Then
             ' True lets the caller close. The question is asked only when isAccepted is True.
-            If MsgBox("Dane nie zostały zapisane. Czy napewno chcesz wyjść?", MsgBoxStyle.YesNo, "Sigma Ewidencja Środków Trwałych") = MsgBoxResult.Yes Then
+            If MsgBox("Dane nie zostały zapisane. Czy napewno chcesz wyjść?", MsgBoxStyle.YesNo, TITLE) = MsgBoxResult.Yes Then
                 Return True
             Else
                 Return False
@@ -522,7 +522,7 @@ Public Class WinSigmaEST
         Next
 
         If isAccepted And isAnyChange Then
-            If MsgBox("Dane nie zostały zapisane. Czy napewno chcesz wyjść?", MsgBoxStyle.YesNo, "Sigma Ewidencja Środków Trwałych") = MsgBoxResult.Yes Then
+            If MsgBox("Dane nie zostały zapisane. Czy napewno chcesz wyjść?", MsgBoxStyle.YesNo, TITLE) = MsgBoxResult.Yes Then
                 Return True
             Else
                 Return False
@@ -578,7 +578,7 @@ Public Class WinSigmaEST
 
         'Sprawdzenie czy jest komunikat
         If Not String.IsNullOrEmpty(version) Then
-            MsgBox(version, MsgBoxStyle.OkOnly, "Sigma Ewidencja Środków Trwałych")
+            MsgBox(version, MsgBoxStyle.OkOnly, TITLE)
             ' isOk stays True only when the sole problem is an outdated application. Startup then
             ' continues after the about window; any database or procedure mismatch exits instead.
             If isOk Then

@@ -43,11 +43,11 @@ Public Class XmlManager
                 End If
                 If ops.ShowDialog() = Windows.Forms.DialogResult.OK Then
                     File.WriteAllText(ops.FileName, Text)
-                    MsgBox("Wykonano Export transakcji do XML", MsgBoxStyle.OkOnly, "Sigma Ewidencja Środków Trwałych")
+                    MsgBox("Wykonano Export transakcji do XML", MsgBoxStyle.OkOnly, TITLE)
                 End If
 
             Catch one As Exception
-                MsgBox(one.Message, MsgBoxStyle.OkOnly, "Sigma Ewidencja Środków Trwałych")
+                MsgBox(one.Message, MsgBoxStyle.OkOnly, TITLE)
             End Try
         Catch two As Exception
             ExceptionHandling(two)
@@ -71,11 +71,11 @@ Public Class XmlManager
                 sqlCm.Parameters.Add("@rok", SqlDbType.Int).Value = MainAppWin.GetBalancePeriod()
                 result = CStr(sqlCm.ExecuteNonQuery())
                 If Not (String.IsNullOrEmpty(Text)) Then
-                    MsgBox("Wykonano Import transakcji z XML", MsgBoxStyle.OkOnly, "Sigma Ewidencja Środków Trwałych")
+                    MsgBox("Wykonano Import transakcji z XML", MsgBoxStyle.OkOnly, TITLE)
                 End If
 
             Catch one As Exception
-                MsgBox(one.Message, MsgBoxStyle.OkOnly, "Sigma Ewidencja Środków Trwałych")
+                MsgBox(one.Message, MsgBoxStyle.OkOnly, TITLE)
             End Try
         Catch two As Exception
             ExceptionHandling(two)

@@ -49,7 +49,7 @@ Public Class frmAbout
             ' If the query fails, the message is shown and "0" is returned.
             resultValue = cmd.ExecuteScalar
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Sigma Ewidencja Środków Trwałych")
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, TITLE)
         End Try
         Return resultValue
     End Function

@@ -205,7 +205,7 @@ Partial Public Class frmAplikacja
         ' text, so it has to be the nazwa_klasyfikatora column for the text to show.
         Dim emptyRow As DataRow = dt.NewRow
         emptyRow.Item(0) = -1
-        emptyRow.Item(4) = "-- wszystkie --"
+        emptyRow.Item(4) = LABEL_ALL
         ' Inserting at index 0 before binding makes "all" the initial selection.
         dt.Rows.InsertAt(emptyRow, 0)
         Me.cmbAmortizationTypes.DataSource = dt
@@ -215,7 +215,7 @@ Partial Public Class frmAplikacja
         Dim dt2 As DataTable = Me.DAOResponsiblePersons.GetDataTable
         Dim emptyRow2 As DataRow = dt2.NewRow
         emptyRow2.Item(0) = -1
-        emptyRow2.Item(4) = "-- wszystkie --"
+        emptyRow2.Item(4) = LABEL_ALL
         dt2.Rows.InsertAt(emptyRow2, 0)
         Me.cmbResponsiblePersons.DataSource = dt2
         Me.cmbResponsiblePersons.DisplayMember = "nazwa_klasyfikatora"
@@ -224,7 +224,7 @@ Partial Public Class frmAplikacja
         Dim dt3 As DataTable = Me.DAODestinations.GetDataTable
         Dim emptyRow3 As DataRow = dt3.NewRow
         emptyRow3.Item(0) = -1
-        emptyRow3.Item(4) = "-- wszystkie --"
+        emptyRow3.Item(4) = LABEL_ALL
         dt3.Rows.InsertAt(emptyRow3, 0)
         Me.cmbDestinations.DataSource = dt3
         Me.cmbDestinations.DisplayMember = "nazwa_klasyfikatora"
@@ -233,7 +233,7 @@ Partial Public Class frmAplikacja
         Dim dt4 As DataTable = Me.DAOWaysOfUsage.GetDataTable
         Dim emptyRow4 As DataRow = dt4.NewRow
         emptyRow4.Item(0) = -1
-        emptyRow4.Item(4) = "-- wszystkie --"
+        emptyRow4.Item(4) = LABEL_ALL
         dt4.Rows.InsertAt(emptyRow4, 0)
         Me.cmbUsages.DataSource = dt4
         Me.cmbUsages.DisplayMember = "nazwa_klasyfikatora"
@@ -242,7 +242,7 @@ Partial Public Class frmAplikacja
         Dim dt5 As DataTable = Me.DAOOwnerTypes.GetDataTable
         Dim emptyRow5 As DataRow = dt5.NewRow
         emptyRow5.Item(0) = -1
-        emptyRow5.Item(4) = "-- wszystkie --"
+        emptyRow5.Item(4) = LABEL_ALL
         dt5.Rows.InsertAt(emptyRow5, 0)
         Me.cmbOwnerType.DataSource = dt5
         Me.cmbOwnerType.DisplayMember = "nazwa_klasyfikatora"
@@ -251,7 +251,7 @@ Partial Public Class frmAplikacja
         Dim dt6 As DataTable = Me.DAOUsagePlace.GetDataTable
         Dim emptyRow6 As DataRow = dt6.NewRow
         emptyRow6.Item(0) = -1
-        emptyRow6.Item(4) = "-- wszystkie --"
+        emptyRow6.Item(4) = LABEL_ALL
         dt6.Rows.InsertAt(emptyRow6, 0)
         Me.cmbPlace.DataSource = dt6
         Me.cmbPlace.DisplayMember = "nazwa_klasyfikatora"
@@ -557,7 +557,7 @@ Partial Public Class frmAplikacja
         ' Delete requires a positive id and an OK in the confirmation box. Cancel leaves the data
         ' untouched.
         If currentPernamentAssetsId > 0 Then
-            Dim msg As MsgBoxResult = MsgBox("Czy chcesz trwale usunąć zaznaczony środek trwały ?", MsgBoxStyle.OkCancel, "Sigma Ewidencja Środków Trwałych")
+            Dim msg As MsgBoxResult = MsgBox("Czy chcesz trwale usunąć zaznaczony środek trwały ?", MsgBoxStyle.OkCancel, TITLE)
             If msg = MsgBoxResult.Ok Then
                 ' The data set is reloaded after deleting so the grid no longer lists the removed
                 ' asset.

@@ -54,7 +54,7 @@ Public Class frmBackup
 
         Catch exc As Exception
             problemy = True
-            MsgBox("Bład podczas uruchamiania. Prawdopodobnie brak wpisu w konfiguracji", MsgBoxStyle.OkOnly, "Sigma Ewidencja Środków Trwałych")
+            MsgBox("Bład podczas uruchamiania. Prawdopodobnie brak wpisu w konfiguracji", MsgBoxStyle.OkOnly, TITLE)
 
             MyButtonWykonaj.Enabled = False
         End Try
@@ -95,7 +95,7 @@ Public Class frmBackup
             End If
 
         Catch exc As Exception
-            MsgBox("Bład podczas wykonywania kopii bazy danych", MsgBoxStyle.OkOnly, "Sigma Ewidencja Środków Trwałych")
+            MsgBox("Bład podczas wykonywania kopii bazy danych", MsgBoxStyle.OkOnly, TITLE)
             problemy = True
         End Try
         ' Removing a handler that is not attached does nothing, so repeating it here also covers

@@ -231,7 +231,7 @@ Public Class frmKonfiguracja
         If Not String.IsNullOrEmpty(tbServer.Text) Then
             Return True
         Else
-            MsgBox("Brak podanego serwera bazy danych", , "Sigma Ewidencja Środków Trwałych")
+            MsgBox("Brak podanego serwera bazy danych", , TITLE)
             Return False
         End If
     End Function
@@ -240,7 +240,7 @@ Public Class frmKonfiguracja
         Dim key As String = tbDataBase.Text + " (" + tbServer.Text + ")"
         If dic.Keys.Contains(key) Then
             If Not String.IsNullOrEmpty(key) Then
-                MsgBox("Istnieje już taki wpis w konfiguracji", , "Sigma Ewidencja Środków Trwałych")
+                MsgBox("Istnieje już taki wpis w konfiguracji", , TITLE)
             End If
             Return True
         Else
@@ -329,7 +329,7 @@ Public Class frmKonfiguracja
         winsigma.SetGlobalText(" " & "(Serwer: " & SigmaEST.ItemListXmlProp.Server & " Baza danych: " & SigmaEST.ItemListXmlProp.DataBase & ")")
         My.Forms.WinSigmaEST.CheckVersionDataBaseAndApp()
         If SigmaEST.GetSqlConnection.State = ConnectionState.Closed Then
-            MsgBox("Brak połączenia z bazą danych. Proszę wprowadzić poprawnie dane.", , "Sigma Ewidencja Środków Trwałych")
+            MsgBox("Brak połączenia z bazą danych. Proszę wprowadzić poprawnie dane.", , TITLE)
         Else
             SaveSettings()
 

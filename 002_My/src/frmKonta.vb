@@ -207,7 +207,7 @@ Public Class frmKonta
         If isAccepted = True Then
             Me.isAccepted = True
             'Jesli formularz nie jest wywołany z przycisku Zapisz, wtedy dopytaj czy wyjśćw ogóle i zmiany pominąć
-            If MsgBox("Dane nie zostały zapisane. Czy napewno chcesz wyjść?", MsgBoxStyle.YesNo, "Sigma Ewidencja Środków Trwałych") = MsgBoxResult.Yes Then
+            If MsgBox("Dane nie zostały zapisane. Czy napewno chcesz wyjść?", MsgBoxStyle.YesNo, TITLE) = MsgBoxResult.Yes Then
                 Return True
             Else
                 Return False

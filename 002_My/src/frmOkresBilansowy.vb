@@ -176,14 +176,14 @@ Public Class frmOkresBilansowy
                 balancePeriodUpdateCommand.Parameters.AddWithValue("@rok", year)
                 balancePeriodUpdateCommand.ExecuteNonQuery()
 
-                MsgBox("Funkcja została wykonana poprawnie", MsgBoxStyle.OkOnly, "Sigma Ewidencja Środków Trwałych")
+                MsgBox("Funkcja została wykonana poprawnie", MsgBoxStyle.OkOnly, TITLE)
                 Me.MainAppWin.SetBalancePeriod(year)
                 Me.MainAppWin.MenuStrip.Enabled = True
                 Me.MainAppWin.ToolStrip.Enabled = True
                 Me.MainAppWin.ShowApplicationForm()
 
             Catch ex As Exception
-                MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Sigma Ewidencja Środków Trwałych")
+                MsgBox(ex.Message, MsgBoxStyle.OkOnly, TITLE)
                 Exit Sub
             End Try
 

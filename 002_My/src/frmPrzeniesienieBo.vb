@@ -92,7 +92,7 @@ Public Class frmPrzeniesienieBo
         Try
             ' A From year equal to or later than the To year is rejected.
             If cmbBalancePeriodsFrom.SelectedValue >= cmbBalancePeriodsTo.SelectedValue Then
-                MsgBox("Pole ""Z okresu bilansowego"" powinno być mniejsze od pola ""Do okresu bilansowego"" ", MsgBoxStyle.OkOnly, "Sigma Ewidencja Środków Trwałych")
+                MsgBox("Pole ""Z okresu bilansowego"" powinno być mniejsze od pola ""Do okresu bilansowego"" ", MsgBoxStyle.OkOnly, TITLE)
                 Exit Sub
             End If
             Dim conn As SqlConnection
@@ -110,7 +110,7 @@ Public Class frmPrzeniesienieBo
                 cmd1.Parameters.AddWithValue("@y_from", y_from)
                 cmd1.Parameters.AddWithValue("@y_to", y_to)
                 cmd1.ExecuteNonQuery()
-                MsgBox("Funkcja została wykonana poprawnie", MsgBoxStyle.OkOnly, "Sigma Ewidencja Środków Trwałych")
+                MsgBox("Funkcja została wykonana poprawnie", MsgBoxStyle.OkOnly, TITLE)
 
                 ' The main menus are enabled only after the procedure succeeds.
                 MainAppWindow.MenuStrip.Enabled = True
@@ -120,7 +120,7 @@ Public Class frmPrzeniesienieBo
                 MainAppWindow.ShowApplicationForm()
 
             Catch ex As SqlException
-                MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Sigma Ewidencja Środków Trwałych")
+                MsgBox(ex.Message, MsgBoxStyle.OkOnly, TITLE)
             End Try
 
             ' Reached after success and after a database error alike, so the window closes either
@@ -143,9 +143,9 @@ Public Class frmPrzeniesienieBo
             ' The target is the main window's current balance year, passed as text.
             cmd.Parameters.AddWithValue("@bp_to", MainAppWindow.GetBalancePeriod().ToString)
             cmd.ExecuteNonQuery()
-            MsgBox("Funkcja została wykonana poprawnie", MsgBoxStyle.OkOnly, "Sigma Ewidencja Środków Trwałych")
+            MsgBox("Funkcja została wykonana poprawnie", MsgBoxStyle.OkOnly, TITLE)
         Catch ex As SqlException
-            MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Sigma Ewidencja Środków Trwałych")
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, TITLE)
         End Try
     End Sub
 

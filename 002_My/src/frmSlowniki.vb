@@ -158,7 +158,7 @@ Public Class frmSlowniki
             DaoPlaces.RefreshDataSet()
 
             ' Only reached after all three lists saved and reloaded. Cancel keeps the form open.
-            If MsgBox("Zakończono modyfikacje danych. Czy chcesz zamknąć formatke ?", MsgBoxStyle.OkCancel, "Sigma Ewidencja Środków Trwałych") = MsgBoxResult.Ok Then
+            If MsgBox("Zakończono modyfikacje danych. Czy chcesz zamknąć formatke ?", MsgBoxStyle.OkCancel, TITLE) = MsgBoxResult.Ok Then
                 Me.Close()
             End If
         Catch ex As Exception

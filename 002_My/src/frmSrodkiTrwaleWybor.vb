@@ -254,7 +254,7 @@ Partial Public Class frmSrodkiTrwaleWybor
         ' nazwa_klasyfikatora. -1 is the "all" value passed to Reload. Inserting it at index 0
         ' makes it the initial selection.
         drAmortizationType(0) = -1
-        drAmortizationType(4) = "-- wszystkie --"
+        drAmortizationType(4) = LABEL_ALL
         AmortizationTypesDT.Rows.InsertAt(drAmortizationType, 0)
         Me.cmbAmortizationTypes.DataSource = AmortizationTypesDT
         Me.cmbAmortizationTypes.DisplayMember = "nazwa_klasyfikatora"
@@ -264,7 +264,7 @@ Partial Public Class frmSrodkiTrwaleWybor
         Dim ResponsiblePersonsDT As DataTable = DAOResponsiblePersons.GetDataTable()
         Dim drResponsiblePersons As DataRow = ResponsiblePersonsDT.NewRow()
         drResponsiblePersons(0) = -1
-        drResponsiblePersons(4) = "-- wszystkie --"
+        drResponsiblePersons(4) = LABEL_ALL
         ResponsiblePersonsDT.Rows.InsertAt(drResponsiblePersons, 0)
         Me.cmbResponsiblePersons.DataSource = ResponsiblePersonsDT
         Me.cmbResponsiblePersons.DisplayMember = "nazwa_klasyfikatora"
@@ -273,7 +273,7 @@ Partial Public Class frmSrodkiTrwaleWybor
         Dim DestinationsDT As DataTable = DAODestinations.GetDataTable()
         Dim drDestinations As DataRow = DestinationsDT.NewRow()
         drDestinations(0) = -1
-        drDestinations(4) = "-- wszystkie --"
+        drDestinations(4) = LABEL_ALL
         DestinationsDT.Rows.InsertAt(drDestinations, 0)
         Me.cmbDestinations.DataSource = DestinationsDT
         Me.cmbDestinations.DisplayMember = "nazwa_klasyfikatora"
@@ -282,7 +282,7 @@ Partial Public Class frmSrodkiTrwaleWybor
         Dim WaysOfUsageDT As DataTable = DAOWaysOfUsage.GetDataTable()
         Dim drWaysOfUsage As DataRow = WaysOfUsageDT.NewRow()
         drWaysOfUsage(0) = -1
-        drWaysOfUsage(4) = "-- wszystkie --"
+        drWaysOfUsage(4) = LABEL_ALL
         WaysOfUsageDT.Rows.InsertAt(drWaysOfUsage, 0)
         Me.cmbUsages.DataSource = WaysOfUsageDT
         Me.cmbUsages.DisplayMember = "nazwa_klasyfikatora"
@@ -292,7 +292,7 @@ Partial Public Class frmSrodkiTrwaleWybor
         Dim OwnerTypesDT As DataTable = DAOOwnerTypes.GetDataTable()
         Dim drOwnerTypes As DataRow = OwnerTypesDT.NewRow()
         drOwnerTypes(0) = -1
-        drOwnerTypes(4) = "-- wszystkie --"
+        drOwnerTypes(4) = LABEL_ALL
         OwnerTypesDT.Rows.InsertAt(drOwnerTypes, 0)
         Me.cmbOwnerType.DataSource = OwnerTypesDT
         Me.cmbOwnerType.DisplayMember = "nazwa_klasyfikatora"
@@ -302,7 +302,7 @@ Partial Public Class frmSrodkiTrwaleWybor
         Dim UsagePlaceDT As DataTable = DAOUsagePlace.GetDataTable()
         Dim drUsagePlace As DataRow = UsagePlaceDT.NewRow()
         drUsagePlace(0) = -1
-        drUsagePlace(4) = "-- wszystkie --"
+        drUsagePlace(4) = LABEL_ALL
         UsagePlaceDT.Rows.InsertAt(drUsagePlace, 0)
         Me.cmbPlace.DataSource = UsagePlaceDT
         Me.cmbPlace.DisplayMember = "nazwa_klasyfikatora"

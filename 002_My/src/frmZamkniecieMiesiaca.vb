@@ -72,7 +72,7 @@ Public Class frmZamkniecieMiesiaca
 
 
             Catch ex As Exception
-                MsgBox(ex.Message, , "Sigma Ewidencja Środków Trwałych")
+                MsgBox(ex.Message, , TITLE)
             End Try
             Me.Close()
         Catch ex As Exception
@@ -110,14 +110,14 @@ Public Class frmZamkniecieMiesiaca
 
                 com.ExecuteNonQuery()
 
-                MsgBox("Funkcja została wykonana poprawnie", , "Sigma Ewidencja Środków Trwałych")
+                MsgBox("Funkcja została wykonana poprawnie", , TITLE)
                 ' The main window's menus are re-enabled only after the procedure succeeds.
                 Me.MainAppWindow.MenuStrip.Enabled = True
                 Me.MainAppWindow.ToolStrip.Enabled = True
                 Me.MainAppWindow.ShowApplicationForm()
 
             Catch ex As Exception
-                MsgBox(ex.Message, , "Sigma Ewidencja Środków Trwałych")
+                MsgBox(ex.Message, , TITLE)
             End Try
             ' The form closes both after success and after the error message.
             Me.Close()
