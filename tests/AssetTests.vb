@@ -48,7 +48,7 @@ Public Class AssetTests
         Dim application As frmAplikacja = main.MdiChildren.OfType(Of frmAplikacja).Single
         application.txtNumber.Text = "S2"
         application.btSearch.PerformClick()
-        Assert.Equal({"S2"}, application.grdPernamentAssets.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(1).Value)))
+        Assert.Equal({"S2"}, application.grdPermanentAssets.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(1).Value)))
     End Sub
 
 End Class

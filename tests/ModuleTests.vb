@@ -15,7 +15,7 @@ Public Class ModuleTests
             Assert.True(Ui.Opens(Of SigmaReports.frmRaporty)(AddressOf main.menuItemReports.PerformClick), "frmRaporty")
             Assert.True(Ui.Opens(Of frmZdarzenia)(AddressOf main.miEvents.PerformClick), "frmZdarzenia")
             Assert.True(Ui.Opens(Of frmParametry)(AddressOf main.menuItemSystemParameters.PerformClick), "frmParametry")
-            Assert.True(Ui.Opens(Of frmKonfiguracja)(AddressOf main.ĄczenieZBazaDanychToolStripMenuItem.PerformClick), "frmKonfiguracja")
+            Assert.True(Ui.Opens(Of frmKonfiguracja)(AddressOf main.PołączenieZBazaDanychToolStripMenuItem.PerformClick), "frmKonfiguracja")
             Assert.True(Ui.Opens(Of frmkonfiguracja2)(AddressOf main.KonfiguracjaAplikacjiToolStripMenuItem.PerformClick), "frmkonfiguracja2")
             Assert.True(Ui.Opens(Of frmBackup)(AddressOf main.BackupBazyDanychToolStripMenuItem.PerformClick), "frmBackup")
             Assert.True(Ui.Opens(Of frmPrzeniesienieBo)(AddressOf main.UstawToolStripMenuItem.PerformClick), "frmPrzeniesienieBo")
@@ -42,10 +42,10 @@ Public Class ModuleTests
         main.StatusBarToolStripMenuItem.PerformClick()
 
         Ui.OnForm(Of frmOkresBilansowy)(Sub(f) f.Close())
-        main.ShortcatBelt.PerformClick()
+        main.ShortcutBelt.PerformClick()
         Dim bar As frmPasekSkrotow = main.MdiChildren.OfType(Of frmPasekSkrotow).Single
         Assert.True(Ui.Opens(Of frmKonta)(AddressOf bar.btAccount.PerformClick), "frmKonta")
-        main.ShortcatBelt.PerformClick()
+        main.ShortcutBelt.PerformClick()
         Assert.False(bar.Visible)
     End Sub
 
@@ -191,7 +191,7 @@ Public Class ModuleTests
         Dim application As frmAplikacja = main.MdiChildren.OfType(Of frmAplikacja).Single
         application.txtNumber.Text = "N"
         application.btSearch.PerformClick()
-        Dim grid As DataGridView = application.grdPernamentAssets
+        Dim grid As DataGridView = application.grdPermanentAssets
         Assert.Equal({"N1", "N2"}, grid.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(1).Value) & CStr(r.Cells(2).Value)))
         grid.CurrentCell = grid.Rows(0).Cells(1)
         application.BindingNavigatorMoveNextItem.PerformClick()
@@ -238,7 +238,7 @@ Public Class ModuleTests
                                                                           End Sub)
                                           f.btnWybierz.PerformClick()
                                       End Sub)
-        main.ĄczenieZBazaDanychToolStripMenuItem.PerformClick()
+        main.PołączenieZBazaDanychToolStripMenuItem.PerformClick()
         Assert.Equal({2, 1}, counts)
         Assert.Equal("archiwum2 (127.0.0.1,14331)", renamed)
         Assert.Equal(1, New ConfigXML("winsrtcnf.xml").GetSections("database").Count)

@@ -94,7 +94,7 @@ Public Class ReportTests
         Dim application As frmAplikacja = main.MdiChildren.OfType(Of frmAplikacja).Single
         application.txtNumber.Text = "K"
         application.btSearch.PerformClick()
-        application.grdPernamentAssets.CurrentCell = application.grdPernamentAssets.Rows(0).Cells(3)
+        application.grdPermanentAssets.CurrentCell = application.grdPermanentAssets.Rows(0).Cells(3)
         application.tsBtnPrint.PerformClick()
         Dim card As frmPodgladRaportu = System.Windows.Forms.Application.OpenForms.OfType(Of frmPodgladRaportu).Single(Function(f) f.Visible)
         Assert.Contains("Środek K3", card.viewer.ReportText)

@@ -22,14 +22,14 @@ Public Class TransactionTests
         Dim picked As Integer = -1
         Dim choosing As New frmSrodkiTrwaleWybor(Database.TestYear)
         Ui.OnForm(Of frmSrodkiTrwaleWybor)(Sub(picker)
-                                               Dim grid As DataGridView = picker.grdPernamentAssets
+                                               Dim grid As DataGridView = picker.grdPermanentAssets
                                                grid.Focus()
                                                grid.CurrentCell = grid.Rows(0).Cells(1)
                                                picked = CInt(grid.Rows(0).Cells("id_srodek_trwaly").Value)
                                                Process.Start("xdotool", "key Return")
                                            End Sub)
         choosing.ShowDialog()
-        Assert.Equal(picked, choosing.GetCurrentPernamentAssetsId)
+        Assert.Equal(picked, choosing.GetCurrentPermanentAssetsId)
         Dim form As New frmTransakcje(main, 1)
         form.Show()
         form.cmbType.SelectedIndex = 1

@@ -29,7 +29,7 @@ Public Class Calendar
 
     End Sub
 
-    Public Function getMountsTable() As DataTable
+    Public Function getMonthsTable() As DataTable
         Return MonthsTable
     End Function
 
@@ -45,9 +45,9 @@ Public Class Calendar
         ' month needs "name" and "value" children, and CInt throws on non-numeric text.
         Dim SectionArray As ArrayList = Configuration.GetSection("months").GetSections("month")
 
-        For Each xConfitElement As ConfigXML In SectionArray
-            Dim name As String = xConfitElement.GetSection("name").GetValue()
-            Dim value As Integer = CInt(xConfitElement.GetSection("value").GetValue())
+        For Each xConfigElement As ConfigXML In SectionArray
+            Dim name As String = xConfigElement.GetSection("name").GetValue()
+            Dim value As Integer = CInt(xConfigElement.GetSection("value").GetValue())
 
             Row = MonthsTable.NewRow()
 
@@ -65,9 +65,9 @@ Public Class Calendar
 
         Dim SectionArray As ArrayList = Configuration.GetSection("years").GetSections("year")
 
-        For Each xConfitElement As ConfigXML In SectionArray
-            Dim name As String = xConfitElement.GetSection("name").GetValue()
-            Dim value As Integer = CInt(xConfitElement.GetSection("value").GetValue())
+        For Each xConfigElement As ConfigXML In SectionArray
+            Dim name As String = xConfigElement.GetSection("name").GetValue()
+            Dim value As Integer = CInt(xConfigElement.GetSection("value").GetValue())
 
             Row = YearsTable.NewRow()
 

@@ -279,7 +279,7 @@ Public Class PermanentAssetsDAO
            row.Delete()
            ' The refill below runs whether or not this save succeeded. After a refused delete it
            ' brings the row back from the database.
-           Me.SaveChangesAfeterDelete()
+           Me.SaveChangesAfterDelete()
 
            ' Ponownie przeczytaj dane
            PermanentAssetsDS.Clear()
@@ -291,7 +291,7 @@ Public Class PermanentAssetsDAO
    ''' Every failure, whatever its cause, is shown with the fixed message below instead of
    ''' ex.Message.
    ''' </summary>
-   Public Function SaveChangesAfeterDelete() As Boolean
+   Public Function SaveChangesAfterDelete() As Boolean
 
        Try
            ' This sends every pending change in the table, not only the deletion.

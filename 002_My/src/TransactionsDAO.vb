@@ -174,9 +174,9 @@ Implements IDataSet
     ''' a NULL result that CInt cannot convert, shows a message and returns 1. No result row at all
     ''' gives 0, because CInt(Nothing) is 0.
     ''' </summary>
-    Public Function GetTheLastNumber(ByVal iType As Integer, ByVal idBilancePeriod As Integer)
+    Public Function GetTheLastNumber(ByVal iType As Integer, ByVal idBalancePeriod As Integer)
 
-        Dim nTheLastNumner As Integer = 1
+        Dim nTheLastNumber As Integer = 1
         Try
             Dim sqlCn As SqlConnection = GetSqlConnection()
 
@@ -186,9 +186,9 @@ Implements IDataSet
                 Dim sqlCm As SqlCommand = New SqlCommand(sqlQ, sqlCn)
 
                 ' These names must match the parameters used in Queries.QueryGetTheLastNumber.
-                sqlCm.Parameters.Add(New SqlParameter("okres_bilansowy", SqlDbType.Int)).Value = idBilancePeriod
+                sqlCm.Parameters.Add(New SqlParameter("okres_bilansowy", SqlDbType.Int)).Value = idBalancePeriod
                 sqlCm.Parameters.Add(New SqlParameter("id_rodzaj_transakcji", SqlDbType.Int)).Value = iType
-                nTheLastNumner = CInt(sqlCm.ExecuteScalar())
+                nTheLastNumber = CInt(sqlCm.ExecuteScalar())
 
             Catch one As Exception
                 MsgBox(one.Message, MsgBoxStyle.OkOnly, TITLE)
@@ -196,7 +196,7 @@ Implements IDataSet
         Catch two As Exception
             ExceptionHandling(two)
         End Try
-        Return nTheLastNumner
+        Return nTheLastNumber
 
     End Function
 

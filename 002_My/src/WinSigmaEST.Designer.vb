@@ -24,7 +24,7 @@ Partial Class WinSigmaEST
         Me.ViewMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolBarToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.StatusBarToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ShortcatBelt = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ShortcutBelt = New System.Windows.Forms.ToolStripMenuItem()
         Me.MainFormToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.EDIToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.menuItemTransactions = New System.Windows.Forms.ToolStripMenuItem()
@@ -40,7 +40,7 @@ Partial Class WinSigmaEST
         Me.UsunięcieNaliczeniaICofnięcieZamknięciaMiesiącaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.KonfiguracjaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.KonfiguracjaToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ĄczenieZBazaDanychToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.PołączenieZBazaDanychToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.KonfiguracjaAplikacjiToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.menuItemSystemParameters = New System.Windows.Forms.ToolStripMenuItem()
         Me.BackupBazyDanychToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -89,7 +89,7 @@ Partial Class WinSigmaEST
         '
         'ViewMenu
         '
-        Me.ViewMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolBarToolStripMenuItem, Me.StatusBarToolStripMenuItem, Me.ShortcatBelt, Me.MainFormToolStripMenuItem})
+        Me.ViewMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolBarToolStripMenuItem, Me.StatusBarToolStripMenuItem, Me.ShortcutBelt, Me.MainFormToolStripMenuItem})
         Me.ViewMenu.Name = "ViewMenu"
         Me.ViewMenu.Size = New System.Drawing.Size(53, 20)
         Me.ViewMenu.Text = "&Widok"
@@ -112,13 +112,13 @@ Partial Class WinSigmaEST
         Me.StatusBarToolStripMenuItem.Size = New System.Drawing.Size(168, 22)
         Me.StatusBarToolStripMenuItem.Text = "&Status Bar"
         '
-        'ShortcatBelt
+        'ShortcutBelt
         '
-        Me.ShortcatBelt.CheckOnClick = True
-        Me.ShortcatBelt.Name = "ShortcatBelt"
-        Me.ShortcatBelt.Size = New System.Drawing.Size(168, 22)
-        Me.ShortcatBelt.Text = "Paske skrótów"
-        Me.ShortcatBelt.Visible = False
+        Me.ShortcutBelt.CheckOnClick = True
+        Me.ShortcutBelt.Name = "ShortcutBelt"
+        Me.ShortcutBelt.Size = New System.Drawing.Size(168, 22)
+        Me.ShortcutBelt.Text = "Paske skrótów"
+        Me.ShortcutBelt.Visible = False
         '
         'MainFormToolStripMenuItem
         '
@@ -218,16 +218,16 @@ Partial Class WinSigmaEST
         '
         'KonfiguracjaToolStripMenuItem1
         '
-        Me.KonfiguracjaToolStripMenuItem1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ĄczenieZBazaDanychToolStripMenuItem, Me.KonfiguracjaAplikacjiToolStripMenuItem})
+        Me.KonfiguracjaToolStripMenuItem1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.PołączenieZBazaDanychToolStripMenuItem, Me.KonfiguracjaAplikacjiToolStripMenuItem})
         Me.KonfiguracjaToolStripMenuItem1.Name = "KonfiguracjaToolStripMenuItem1"
         Me.KonfiguracjaToolStripMenuItem1.Size = New System.Drawing.Size(182, 22)
         Me.KonfiguracjaToolStripMenuItem1.Text = "Konfiguracja..."
         '
-        'ĄczenieZBazaDanychToolStripMenuItem
+        'PołączenieZBazaDanychToolStripMenuItem
         '
-        Me.ĄczenieZBazaDanychToolStripMenuItem.Name = "ĄczenieZBazaDanychToolStripMenuItem"
-        Me.ĄczenieZBazaDanychToolStripMenuItem.Size = New System.Drawing.Size(207, 22)
-        Me.ĄczenieZBazaDanychToolStripMenuItem.Text = "Połączenie z baza danych"
+        Me.PołączenieZBazaDanychToolStripMenuItem.Name = "PołączenieZBazaDanychToolStripMenuItem"
+        Me.PołączenieZBazaDanychToolStripMenuItem.Size = New System.Drawing.Size(207, 22)
+        Me.PołączenieZBazaDanychToolStripMenuItem.Text = "Połączenie z baza danych"
         '
         'KonfiguracjaAplikacjiToolStripMenuItem
         '
@@ -361,7 +361,7 @@ Partial Class WinSigmaEST
     Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton
-    Friend WithEvents ShortcatBelt As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ShortcutBelt As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents KonfiguracjaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents menuItemSystemParameters As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents RaportyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -375,7 +375,7 @@ Partial Class WinSigmaEST
     Friend WithEvents NaliczenieOrazToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents UsunięcieNaliczeniaICofnięcieZamknięciaMiesiącaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents KonfiguracjaToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ĄczenieZBazaDanychToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PołączenieZBazaDanychToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents KonfiguracjaAplikacjiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents BackupBazyDanychToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 End Class

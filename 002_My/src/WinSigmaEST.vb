@@ -234,7 +234,7 @@ Public Class WinSigmaEST
         End If
     End Sub
 
-    Private Sub WinSigmaEDI_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub WinSigmaEST_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
         'Rootowy formularz MDI aplikacji
         Me.Text = TITLE & " - " & wersjaProgramu
@@ -351,10 +351,10 @@ Public Class WinSigmaEST
         Shell("notepad.exe", AppWinStyle.NormalFocus)
     End Sub
 
-    Private Sub PasekSkrótówToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShortcatBelt.Click
+    Private Sub PasekSkrótówToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShortcutBelt.Click
         ' CheckOnClick flips Checked before Click fires, so True means the item was just switched
         ' on.
-        If (Me.ShortcatBelt.Checked) Then
+        If (Me.ShortcutBelt.Checked) Then
             Me.ShowQuickForm()
             Return
         End If
@@ -590,7 +590,7 @@ Public Class WinSigmaEST
             End If
         End If
     End Sub
-    Private Sub KonfiguracjaToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ĄczenieZBazaDanychToolStripMenuItem.Click
+    Private Sub PołączenieZBazaDanychToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PołączenieZBazaDanychToolStripMenuItem.Click
         ' Unlike the call at load, this opens frmKonfiguracja without the second argument.
         formKonfiguracja = New frmKonfiguracja(Me)
         formKonfiguracja.ShowDialog()

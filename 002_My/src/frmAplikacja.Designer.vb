@@ -32,8 +32,8 @@ Partial Class frmAplikacja
         Me.NavigationTree = New System.Windows.Forms.TreeView()
         Me.ImageList1 = New System.Windows.Forms.ImageList(Me.components)
         Me.grbEmployers = New System.Windows.Forms.GroupBox()
-        Me.grdPernamentAssets = New System.Windows.Forms.DataGridView()
-        Me.PernamentAssetsNavigator = New System.Windows.Forms.BindingNavigator(Me.components)
+        Me.grdPermanentAssets = New System.Windows.Forms.DataGridView()
+        Me.PermanentAssetsNavigator = New System.Windows.Forms.BindingNavigator(Me.components)
         Me.BindingNavigatorCountItem = New System.Windows.Forms.ToolStripLabel()
         Me.BindingNavigatorMoveFirstItem = New System.Windows.Forms.ToolStripButton()
         Me.BindingNavigatorMovePreviousItem = New System.Windows.Forms.ToolStripButton()
@@ -75,9 +75,9 @@ Partial Class frmAplikacja
         Me.GroupBox1.SuspendLayout()
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.grbEmployers.SuspendLayout()
-        CType(Me.grdPernamentAssets, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.PernamentAssetsNavigator, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.PernamentAssetsNavigator.SuspendLayout()
+        CType(Me.grdPermanentAssets, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PermanentAssetsNavigator, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.PermanentAssetsNavigator.SuspendLayout()
         Me.gbSearchCriteria.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -197,8 +197,8 @@ Partial Class frmAplikacja
         Me.grbEmployers.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.grbEmployers.Controls.Add(Me.grdPernamentAssets)
-        Me.grbEmployers.Controls.Add(Me.PernamentAssetsNavigator)
+        Me.grbEmployers.Controls.Add(Me.grdPermanentAssets)
+        Me.grbEmployers.Controls.Add(Me.PermanentAssetsNavigator)
         Me.grbEmployers.Location = New System.Drawing.Point(3, 171)
         Me.grbEmployers.Name = "grbEmployers"
         Me.grbEmployers.Size = New System.Drawing.Size(829, 384)
@@ -206,7 +206,7 @@ Partial Class frmAplikacja
         Me.grbEmployers.TabStop = False
         Me.grbEmployers.Text = "Przeglądaj wyszukane środki trwałe"
         '
-        'grdPernamentAssets
+        'grdPermanentAssets
         '
         DataGridViewCellStyle1.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle1.BackColor = System.Drawing.SystemColors.Control
@@ -215,8 +215,8 @@ Partial Class frmAplikacja
         DataGridViewCellStyle1.SelectionBackColor = System.Drawing.SystemColors.Highlight
         DataGridViewCellStyle1.SelectionForeColor = System.Drawing.SystemColors.HighlightText
         DataGridViewCellStyle1.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
-        Me.grdPernamentAssets.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle1
-        Me.grdPernamentAssets.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.grdPermanentAssets.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle1
+        Me.grdPermanentAssets.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         DataGridViewCellStyle2.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle2.BackColor = System.Drawing.SystemColors.Window
         DataGridViewCellStyle2.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(238, Byte))
@@ -224,11 +224,11 @@ Partial Class frmAplikacja
         DataGridViewCellStyle2.SelectionBackColor = System.Drawing.SystemColors.Highlight
         DataGridViewCellStyle2.SelectionForeColor = System.Drawing.SystemColors.HighlightText
         DataGridViewCellStyle2.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
-        Me.grdPernamentAssets.DefaultCellStyle = DataGridViewCellStyle2
-        Me.grdPernamentAssets.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.grdPernamentAssets.Location = New System.Drawing.Point(3, 41)
-        Me.grdPernamentAssets.Name = "grdPernamentAssets"
-        Me.grdPernamentAssets.ReadOnly = True
+        Me.grdPermanentAssets.DefaultCellStyle = DataGridViewCellStyle2
+        Me.grdPermanentAssets.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.grdPermanentAssets.Location = New System.Drawing.Point(3, 41)
+        Me.grdPermanentAssets.Name = "grdPermanentAssets"
+        Me.grdPermanentAssets.ReadOnly = True
         DataGridViewCellStyle3.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleLeft
         DataGridViewCellStyle3.BackColor = System.Drawing.SystemColors.Control
         DataGridViewCellStyle3.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(238, Byte))
@@ -236,26 +236,26 @@ Partial Class frmAplikacja
         DataGridViewCellStyle3.SelectionBackColor = System.Drawing.SystemColors.Highlight
         DataGridViewCellStyle3.SelectionForeColor = System.Drawing.SystemColors.HighlightText
         DataGridViewCellStyle3.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
-        Me.grdPernamentAssets.RowHeadersDefaultCellStyle = DataGridViewCellStyle3
-        Me.grdPernamentAssets.Size = New System.Drawing.Size(823, 340)
-        Me.grdPernamentAssets.TabIndex = 9
+        Me.grdPermanentAssets.RowHeadersDefaultCellStyle = DataGridViewCellStyle3
+        Me.grdPermanentAssets.Size = New System.Drawing.Size(823, 340)
+        Me.grdPermanentAssets.TabIndex = 9
         '
-        'PernamentAssetsNavigator
+        'PermanentAssetsNavigator
         '
-        Me.PernamentAssetsNavigator.AddNewItem = Nothing
-        Me.PernamentAssetsNavigator.CountItem = Me.BindingNavigatorCountItem
-        Me.PernamentAssetsNavigator.DeleteItem = Nothing
-        Me.PernamentAssetsNavigator.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.BindingNavigatorMoveFirstItem, Me.BindingNavigatorMovePreviousItem, Me.BindingNavigatorSeparator, Me.BindingNavigatorPositionItem, Me.BindingNavigatorCountItem, Me.BindingNavigatorSeparator1, Me.BindingNavigatorMoveNextItem, Me.BindingNavigatorMoveLastItem, Me.BindingNavigatorSeparator2, Me.tsbCreate, Me.ToolStripSeparator1, Me.tsbEdit, Me.ToolStripSeparator2, Me.tsbDelete, Me.ToolStripSeparator3, Me.tsBtnPrint})
-        Me.PernamentAssetsNavigator.Location = New System.Drawing.Point(3, 16)
-        Me.PernamentAssetsNavigator.MoveFirstItem = Me.BindingNavigatorMoveFirstItem
-        Me.PernamentAssetsNavigator.MoveLastItem = Me.BindingNavigatorMoveLastItem
-        Me.PernamentAssetsNavigator.MoveNextItem = Me.BindingNavigatorMoveNextItem
-        Me.PernamentAssetsNavigator.MovePreviousItem = Me.BindingNavigatorMovePreviousItem
-        Me.PernamentAssetsNavigator.Name = "PernamentAssetsNavigator"
-        Me.PernamentAssetsNavigator.PositionItem = Me.BindingNavigatorPositionItem
-        Me.PernamentAssetsNavigator.Size = New System.Drawing.Size(823, 25)
-        Me.PernamentAssetsNavigator.TabIndex = 10
-        Me.PernamentAssetsNavigator.Text = "BindingNavigator1"
+        Me.PermanentAssetsNavigator.AddNewItem = Nothing
+        Me.PermanentAssetsNavigator.CountItem = Me.BindingNavigatorCountItem
+        Me.PermanentAssetsNavigator.DeleteItem = Nothing
+        Me.PermanentAssetsNavigator.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.BindingNavigatorMoveFirstItem, Me.BindingNavigatorMovePreviousItem, Me.BindingNavigatorSeparator, Me.BindingNavigatorPositionItem, Me.BindingNavigatorCountItem, Me.BindingNavigatorSeparator1, Me.BindingNavigatorMoveNextItem, Me.BindingNavigatorMoveLastItem, Me.BindingNavigatorSeparator2, Me.tsbCreate, Me.ToolStripSeparator1, Me.tsbEdit, Me.ToolStripSeparator2, Me.tsbDelete, Me.ToolStripSeparator3, Me.tsBtnPrint})
+        Me.PermanentAssetsNavigator.Location = New System.Drawing.Point(3, 16)
+        Me.PermanentAssetsNavigator.MoveFirstItem = Me.BindingNavigatorMoveFirstItem
+        Me.PermanentAssetsNavigator.MoveLastItem = Me.BindingNavigatorMoveLastItem
+        Me.PermanentAssetsNavigator.MoveNextItem = Me.BindingNavigatorMoveNextItem
+        Me.PermanentAssetsNavigator.MovePreviousItem = Me.BindingNavigatorMovePreviousItem
+        Me.PermanentAssetsNavigator.Name = "PermanentAssetsNavigator"
+        Me.PermanentAssetsNavigator.PositionItem = Me.BindingNavigatorPositionItem
+        Me.PermanentAssetsNavigator.Size = New System.Drawing.Size(823, 25)
+        Me.PermanentAssetsNavigator.TabIndex = 10
+        Me.PermanentAssetsNavigator.Text = "BindingNavigator1"
         '
         'BindingNavigatorCountItem
         '
@@ -604,10 +604,10 @@ Partial Class frmAplikacja
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.grbEmployers.ResumeLayout(False)
         Me.grbEmployers.PerformLayout()
-        CType(Me.grdPernamentAssets, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.PernamentAssetsNavigator, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.PernamentAssetsNavigator.ResumeLayout(False)
-        Me.PernamentAssetsNavigator.PerformLayout()
+        CType(Me.grdPermanentAssets, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PermanentAssetsNavigator, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.PermanentAssetsNavigator.ResumeLayout(False)
+        Me.PermanentAssetsNavigator.PerformLayout()
         Me.gbSearchCriteria.ResumeLayout(False)
         Me.gbSearchCriteria.PerformLayout()
         Me.ResumeLayout(False)
@@ -615,7 +615,7 @@ Partial Class frmAplikacja
     End Sub
     Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
     Friend WithEvents grbEmployers As System.Windows.Forms.GroupBox
-    Friend WithEvents PernamentAssetsNavigator As System.Windows.Forms.BindingNavigator
+    Friend WithEvents PermanentAssetsNavigator As System.Windows.Forms.BindingNavigator
     Friend WithEvents BindingNavigatorCountItem As System.Windows.Forms.ToolStripLabel
     Friend WithEvents BindingNavigatorMoveFirstItem As System.Windows.Forms.ToolStripButton
     Friend WithEvents BindingNavigatorMovePreviousItem As System.Windows.Forms.ToolStripButton
@@ -625,7 +625,7 @@ Partial Class frmAplikacja
     Friend WithEvents BindingNavigatorMoveNextItem As System.Windows.Forms.ToolStripButton
     Friend WithEvents BindingNavigatorMoveLastItem As System.Windows.Forms.ToolStripButton
     Friend WithEvents BindingNavigatorSeparator2 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents grdPernamentAssets As System.Windows.Forms.DataGridView
+    Friend WithEvents grdPermanentAssets As System.Windows.Forms.DataGridView
     Friend WithEvents gbSearchCriteria As System.Windows.Forms.GroupBox
     Friend WithEvents lblPeriod As System.Windows.Forms.Label
     Friend WithEvents cmbPlace As myComboBox

@@ -9,7 +9,7 @@ Partial Public Class frmAplikacja
     Private dtState As DataTable
     Private dsPersonalData As DataSet
     Private rowEmployersIndex As Integer
-    Private currentPernamentAssetsId As Integer
+    Private currentPermanentAssetsId As Integer
 
 
     Private currentPersonalDataId As Integer
@@ -62,7 +62,7 @@ Partial Public Class frmAplikacja
     Private DAOWaysOfUsage As ClassificatorsDAO
     Private DAOOwnerTypes As ClassificatorsDAO
     Private DAOUsagePlace As ClassificatorsDAO
-    Private DeatailsForm As frmSrodkiTrwaleSzczegoly
+    Private DetailsForm As frmSrodkiTrwaleSzczegoly
 
 
     Public Sub New(ByRef mainWin As WinSigmaEST)
@@ -83,7 +83,7 @@ Partial Public Class frmAplikacja
         Me.DAOOwnerTypes = New ClassificatorsDAO
         Me.DAOUsagePlace = New ClassificatorsDAO
         ' -1 marks "no asset selected". Edit, double-click and Enter all check for it.
-        Me.currentPernamentAssetsId = -1
+        Me.currentPermanentAssetsId = -1
 
     End Sub
 
@@ -95,7 +95,7 @@ Partial Public Class frmAplikacja
 
     Private Sub BindGridPermanentAssets()
         PermanentAssetsView = DAOPermanentAssets.GetDataTable().DefaultView
-        With grdPernamentAssets
+        With grdPermanentAssets
             .ColumnHeadersDefaultCellStyle.BackColor = Color.CornflowerBlue
             .DataSource = PermanentAssetsView
             ' Assigning DataSource may already have generated columns. Clearing them after turning
@@ -106,41 +106,41 @@ Partial Public Class frmAplikacja
             EmployersBindingSource.DataSource = PermanentAssetsView
             ' The navigator uses the form's BindingContext and its own BindingSource over the same
             ' view. CellEnter keeps that BindingSource's position in step with the grid.
-            PernamentAssetsNavigator.BindingContext = Me.BindingContext
-            PernamentAssetsNavigator.BindingSource = EmployersBindingSource
+            PermanentAssetsNavigator.BindingContext = Me.BindingContext
+            PermanentAssetsNavigator.BindingSource = EmployersBindingSource
             'Define masks
             Dim maskedTextBox1 As New MaskedTextBox("00/00/0000")
             'Add columns
 
             'Column 1
-            Dim pernamentAssetsIdCol As New DataGridViewTextBoxColumn()
+            Dim permanentAssetsIdCol As New DataGridViewTextBoxColumn()
             ' The hidden id column is named so CellEnter and Load can find it with
             ' Cells("id_srodek_trwaly") and Columns("id_srodek_trwaly").
-            pernamentAssetsIdCol.DataPropertyName = "id_srodek_trwaly"
-            pernamentAssetsIdCol.Name = "id_srodek_trwaly"
-            pernamentAssetsIdCol.Width = 100
-            pernamentAssetsIdCol.Visible = False
-            grdPernamentAssets.Columns.Add(pernamentAssetsIdCol)
+            permanentAssetsIdCol.DataPropertyName = "id_srodek_trwaly"
+            permanentAssetsIdCol.Name = "id_srodek_trwaly"
+            permanentAssetsIdCol.Width = 100
+            permanentAssetsIdCol.Visible = False
+            grdPermanentAssets.Columns.Add(permanentAssetsIdCol)
 
             Dim accountCol As New DataGridViewTextBoxColumn()
             accountCol.DataPropertyName = "klrst"
             accountCol.HeaderText = "Krst"
             accountCol.Width = 30
-            grdPernamentAssets.Columns.Add(accountCol)
+            grdPermanentAssets.Columns.Add(accountCol)
 
             Dim inventoryNumberCol As New DataGridViewTextBoxColumn()
             inventoryNumberCol.DataPropertyName = "numer_inwentarzowy"
             inventoryNumberCol.HeaderText = "Numer inwentarzowy"
             inventoryNumberCol.Width = 50
             inventoryNumberCol.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-            grdPernamentAssets.Columns.Add(inventoryNumberCol)
+            grdPermanentAssets.Columns.Add(inventoryNumberCol)
 
             Dim nameCol As New DataGridViewTextBoxColumn()
             nameCol.DataPropertyName = "nazwa"
             nameCol.HeaderText = "Nazwa"
             nameCol.Width = 300
             nameCol.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
-            grdPernamentAssets.Columns.Add(nameCol)
+            grdPermanentAssets.Columns.Add(nameCol)
 
             Dim calendarCol As New CalendarColumn()
             calendarCol.DataPropertyName = "data_powstania"
@@ -153,7 +153,7 @@ Partial Public Class frmAplikacja
 
 
             End With
-            grdPernamentAssets.Columns.Add(calendarCol)
+            grdPermanentAssets.Columns.Add(calendarCol)
             Dim boughtDateCol As New CalendarColumn()
             boughtDateCol.DataPropertyName = "data_nabycia"
             boughtDateCol.HeaderText = "Data nabycia"
@@ -163,7 +163,7 @@ Partial Public Class frmAplikacja
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                 .SortMode = DataGridViewColumnSortMode.Automatic
             End With
-            grdPernamentAssets.Columns.Add(boughtDateCol)
+            grdPermanentAssets.Columns.Add(boughtDateCol)
 
             Dim amortizationRateCol As New DataGridViewTextBoxColumn()
             amortizationRateCol.DataPropertyName = "stawka"
@@ -176,7 +176,7 @@ Partial Public Class frmAplikacja
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
 
             End With
-            grdPernamentAssets.Columns.Add(amortizationRateCol)
+            grdPermanentAssets.Columns.Add(amortizationRateCol)
 
             Dim usagePlaceCol As New DataGridViewComboBoxColumn()
             usagePlaceCol.DataPropertyName = "id_klasyfikator_miejsce_uzytkowania"
@@ -190,8 +190,8 @@ Partial Public Class frmAplikacja
                 ' nazwa_klasyfikatora text without a drop-down button.
                 .DisplayStyle = DataGridViewComboBoxDisplayStyle.Nothing
             End With
-            grdPernamentAssets.Columns.Add(usagePlaceCol)
-            AddHandler grdPernamentAssets.CellFormatting, AddressOf SigmaEST.ShowComboDisplayMember
+            grdPermanentAssets.Columns.Add(usagePlaceCol)
+            AddHandler grdPermanentAssets.CellFormatting, AddressOf SigmaEST.ShowComboDisplayMember
 
         End With
     End Sub
@@ -274,7 +274,7 @@ Partial Public Class frmAplikacja
             Dim place As Integer = CInt(cmbPlace.SelectedValue)
             ' Only this call runs the filtered query. Changing a combo box alone updates just its
             ' tooltip.
-            RefillGrid(grdPernamentAssets, PermanentAssetsView, Sub() DAOPermanentAssets.Reload(balancePeriod, number, permanentAssetType, responsiblePerson, destination, usage, owner, place))
+            RefillGrid(grdPermanentAssets, PermanentAssetsView, Sub() DAOPermanentAssets.Reload(balancePeriod, number, permanentAssetType, responsiblePerson, destination, usage, owner, place))
         Catch exc As Exception
             ' Any failure while reading the filters or searching is passed to the shared handler
             ' instead of escaping the click event.
@@ -334,7 +334,7 @@ Partial Public Class frmAplikacja
 
         InitComboBox()
         BindGridPermanentAssets()
-        Me.grdPernamentAssets.Columns("id_srodek_trwaly").Visible = False
+        Me.grdPermanentAssets.Columns("id_srodek_trwaly").Visible = False
     End Sub
 #Region "navigation of form"
 
@@ -395,20 +395,20 @@ Partial Public Class frmAplikacja
         IsNavigationAction = False
     End Sub
 
-    Private Sub grdPernamentAssets_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdPernamentAssets.CellEnter
+    Private Sub grdPermanentAssets_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdPermanentAssets.CellEnter
         rowEmployersIndex = e.RowIndex
-        If grdPernamentAssets.Rows(e.RowIndex) IsNot Nothing Then
+        If grdPermanentAssets.Rows(e.RowIndex) IsNot Nothing Then
 
             ' The Cells.Count check skips rows before the manual columns exist, because the
             ' "id_srodek_trwaly" lookup needs that column.
-            If Me.grdPernamentAssets.Rows(e.RowIndex).Cells.Count > 1 Then
+            If Me.grdPermanentAssets.Rows(e.RowIndex).Cells.Count > 1 Then
                 ' A row whose id cell is DBNull clears the selection to -1. The edit, double-click
                 ' and Enter handlers then do nothing.
-                If Me.grdPernamentAssets.Rows(e.RowIndex).Cells("id_srodek_trwaly").Value IsNot System.DBNull.Value Then
-                    currentPernamentAssetsId = CInt(Me.grdPernamentAssets.Rows(e.RowIndex).Cells("id_srodek_trwaly").Value)
+                If Me.grdPermanentAssets.Rows(e.RowIndex).Cells("id_srodek_trwaly").Value IsNot System.DBNull.Value Then
+                    currentPermanentAssetsId = CInt(Me.grdPermanentAssets.Rows(e.RowIndex).Cells("id_srodek_trwaly").Value)
                     currentRowId = e.RowIndex
                 Else
-                    currentPernamentAssetsId = -1
+                    currentPermanentAssetsId = -1
                     currentRowId = -1
                 End If
                 ' When a navigator button moved the grid, the position is already right, so it is
@@ -436,7 +436,7 @@ Partial Public Class frmAplikacja
         NavigationController.ShowFormAfterDblClick(encoding, Symbol)
         ' Asset data is refreshed after a module is opened from the tree, since that module can
         ' change it.
-        RefillGrid(grdPernamentAssets, PermanentAssetsView, AddressOf DAOPermanentAssets.RefreshDataSet)
+        RefillGrid(grdPermanentAssets, PermanentAssetsView, AddressOf DAOPermanentAssets.RefreshDataSet)
 
     End Sub
 
@@ -459,7 +459,7 @@ Partial Public Class frmAplikacja
 
 
     Private Sub tsbEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbEdit.Click
-        If currentPernamentAssetsId <> -1 Then
+        If currentPermanentAssetsId <> -1 Then
             ShowEventForm(False)
         End If
     End Sub
@@ -469,7 +469,7 @@ Partial Public Class frmAplikacja
         ' even if currentRowId changes while the dialog is shown.
         currentRowIdCopy = Me.currentRowId
         ' The details form saves through the DAO of this grid, which refills its list.
-        RefillGrid(grdPernamentAssets, PermanentAssetsView, Sub() ShowDetailsForm(isCreation))
+        RefillGrid(grdPermanentAssets, PermanentAssetsView, Sub() ShowDetailsForm(isCreation))
         BackToTheRecord()
 
     End Sub
@@ -477,32 +477,32 @@ Partial Public Class frmAplikacja
         ' Three cases: no details form yet, so create one; a hidden form that is not disposed, so
         ' reuse it; or a disposed form, so create a new one. Creation uses the period-only
         ' constructor, and editing passes the current asset id.
-        If Me.DeatailsForm Is Nothing Then
+        If Me.DetailsForm Is Nothing Then
             If isCreation Then
-                DeatailsForm = New frmSrodkiTrwaleSzczegoly(Me.DAOPermanentAssets, MainAppWin.GetBalancePeriod())
-                DeatailsForm.ShowDialog(Me)
+                DetailsForm = New frmSrodkiTrwaleSzczegoly(Me.DAOPermanentAssets, MainAppWin.GetBalancePeriod())
+                DetailsForm.ShowDialog(Me)
             Else
-                DeatailsForm = New frmSrodkiTrwaleSzczegoly(Me.DAOPermanentAssets, Me.currentPernamentAssetsId, Me.MainAppWin.GetBalancePeriod(), False)
-                DeatailsForm.ShowDialog(Me)
+                DetailsForm = New frmSrodkiTrwaleSzczegoly(Me.DAOPermanentAssets, Me.currentPermanentAssetsId, Me.MainAppWin.GetBalancePeriod(), False)
+                DetailsForm.ShowDialog(Me)
 
             End If
-        ElseIf DeatailsForm.Visible = False And DeatailsForm.IsDisposed = False Then
+        ElseIf DetailsForm.Visible = False And DetailsForm.IsDisposed = False Then
             ' A reused form is pointed at the current asset, or switched out of edit mode for a
             ' new asset, before it is shown again.
             If Not isCreation Then
-                DeatailsForm.SetPermanentAssetsId(Me.currentPernamentAssetsId)
+                DetailsForm.SetPermanentAssetsId(Me.currentPermanentAssetsId)
             Else
-                DeatailsForm.SetIsEdition(False)
+                DetailsForm.SetIsEdition(False)
             End If
-            DeatailsForm.ShowDialog(Me)
-        ElseIf DeatailsForm.Visible = False And DeatailsForm.IsDisposed = True Then
+            DetailsForm.ShowDialog(Me)
+        ElseIf DetailsForm.Visible = False And DetailsForm.IsDisposed = True Then
             If isCreation Then
-                DeatailsForm = New frmSrodkiTrwaleSzczegoly(Me.DAOPermanentAssets, MainAppWin.GetBalancePeriod())
-                DeatailsForm.ShowDialog(Me)
+                DetailsForm = New frmSrodkiTrwaleSzczegoly(Me.DAOPermanentAssets, MainAppWin.GetBalancePeriod())
+                DetailsForm.ShowDialog(Me)
 
             Else
-                DeatailsForm = New frmSrodkiTrwaleSzczegoly(Me.DAOPermanentAssets, Me.currentPernamentAssetsId, Me.MainAppWin.GetBalancePeriod(), False)
-                DeatailsForm.ShowDialog(Me)
+                DetailsForm = New frmSrodkiTrwaleSzczegoly(Me.DAOPermanentAssets, Me.currentPermanentAssetsId, Me.MainAppWin.GetBalancePeriod(), False)
+                DetailsForm.ShowDialog(Me)
             End If
 
         End If
@@ -512,7 +512,7 @@ Partial Public Class frmAplikacja
         ' -1 means no row was selected when the dialog opened, so nothing is restored.
         If currentRowIdCopy <> -1 Then
             Me.BindingContext.Item(PermanentAssetsView).Position = currentRowIdCopy
-            grdPernamentAssets.Rows.Item(currentRowIdCopy).Selected = True
+            grdPermanentAssets.Rows.Item(currentRowIdCopy).Selected = True
         End If
     End Sub
 
@@ -556,13 +556,13 @@ Partial Public Class frmAplikacja
     Private Sub tsbDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbDelete.Click
         ' Delete requires a positive id and an OK in the confirmation box. Cancel leaves the data
         ' untouched.
-        If currentPernamentAssetsId > 0 Then
+        If currentPermanentAssetsId > 0 Then
             Dim msg As MsgBoxResult = MsgBox("Czy chcesz trwale usunąć zaznaczony środek trwały ?", MsgBoxStyle.OkCancel, TITLE)
             If msg = MsgBoxResult.Ok Then
                 ' The data set is reloaded after deleting so the grid no longer lists the removed
                 ' asset.
-                RefillGrid(grdPernamentAssets, PermanentAssetsView, Sub()
-                                                                        DAOPermanentAssets.Delete(currentPernamentAssetsId)
+                RefillGrid(grdPermanentAssets, PermanentAssetsView, Sub()
+                                                                        DAOPermanentAssets.Delete(currentPermanentAssetsId)
                                                                         DAOPermanentAssets.RefreshDataSet()
                                                                     End Sub)
             End If
@@ -570,16 +570,16 @@ Partial Public Class frmAplikacja
     End Sub
 
 
-    Private Sub grdPernamentAssets_CellMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles grdPernamentAssets.CellMouseDoubleClick
-        If currentPernamentAssetsId <> -1 Then
+    Private Sub grdPermanentAssets_CellMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles grdPermanentAssets.CellMouseDoubleClick
+        If currentPermanentAssetsId <> -1 Then
             ShowEventForm(False)
         End If
     End Sub
 
 
-    Private Sub grdPernamentAssets_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles grdPernamentAssets.KeyDown
+    Private Sub grdPermanentAssets_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles grdPermanentAssets.KeyDown
         If e.KeyData = Keys.Enter Then
-            If currentPernamentAssetsId <> -1 Then
+            If currentPermanentAssetsId <> -1 Then
                 ShowEventForm(False)
             End If
             ' Enter is marked handled even when no asset is selected, so it never moves the grid
@@ -620,7 +620,7 @@ Partial Public Class frmAplikacja
         Dim parameterLists As New List(Of Microsoft.Reporting.WinForms.ReportParameter)
 
         ' The id sent is whatever row was last entered. If none has been entered, it is -1.
-        parameterLists.Add(New Microsoft.Reporting.WinForms.ReportParameter("id_srodek_trwaly", currentPernamentAssetsId.ToString()))
+        parameterLists.Add(New Microsoft.Reporting.WinForms.ReportParameter("id_srodek_trwaly", currentPermanentAssetsId.ToString()))
         parameterLists.Add(New Microsoft.Reporting.WinForms.ReportParameter("rok", Me.MainAppWin.GetBalancePeriod().ToString()))
         ' This relative path is resolved against the process working directory.
         Dim br As String = "Raporty\Karta środka Trwałego.rdl"

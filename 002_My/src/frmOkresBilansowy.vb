@@ -194,15 +194,15 @@ Public Class frmOkresBilansowy
 
     End Sub
 
-    Private Sub CopyPeriodParamteresToNextPeriod()
+    Private Sub CopyPeriodParametersToNextPeriod()
 
         Dim connection As SqlConnection = SigmaEST.GetSqlConnection
-        Dim woodYear As Integer = CInt(Me.cmbBalancePeriods.Text)
+        Dim selectedYear As Integer = CInt(Me.cmbBalancePeriods.Text)
 
         Dim balancePeriodCopySql As String = "Exec EST_Kopiuj_dane_podstawowe @rok, @okres"
         Dim balancePeriodUpdateCommand As SqlCommand = _
             New SqlCommand(balancePeriodCopySql, connection)
-        balancePeriodUpdateCommand.Parameters.AddWithValue("@rok", woodYear)
+        balancePeriodUpdateCommand.Parameters.AddWithValue("@rok", selectedYear)
         balancePeriodUpdateCommand.Parameters.AddWithValue("@okres", Me.MainAppWin.GetBalancePeriod)
         balancePeriodUpdateCommand.ExecuteNonQuery()
 

@@ -131,7 +131,7 @@ Public Class frmPrzeniesienieBo
         End Try
     End Sub
 
-    Private Sub CopyPeriodParamteresToNextPeriod()
+    Private Sub CopyPeriodParametersToNextPeriod()
         Dim conn As SqlConnection
         conn = SigmaEST.GetSqlConnection
         Dim bp_from As Integer

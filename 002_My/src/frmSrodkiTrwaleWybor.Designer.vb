@@ -44,7 +44,7 @@ Partial Class frmSrodkiTrwaleWybor
         Me.grbEmployers = New System.Windows.Forms.GroupBox()
         Me.btnCancel = New System.Windows.Forms.Button()
         Me.btnOk = New System.Windows.Forms.Button()
-        Me.PernamentAssetsNavigator = New System.Windows.Forms.BindingNavigator(Me.components)
+        Me.PermanentAssetsNavigator = New System.Windows.Forms.BindingNavigator(Me.components)
         Me.BindingNavigatorCountItem = New System.Windows.Forms.ToolStripLabel()
         Me.BindingNavigatorMoveFirstItem = New System.Windows.Forms.ToolStripButton()
         Me.BindingNavigatorMovePreviousItem = New System.Windows.Forms.ToolStripButton()
@@ -58,12 +58,12 @@ Partial Class frmSrodkiTrwaleWybor
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
         Me.tsbEdit = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
-        Me.grdPernamentAssets = New System.Windows.Forms.DataGridView()
+        Me.grdPermanentAssets = New System.Windows.Forms.DataGridView()
         Me.gbSearchCriteria.SuspendLayout
         Me.grbEmployers.SuspendLayout
-        CType(Me.PernamentAssetsNavigator,System.ComponentModel.ISupportInitialize).BeginInit
-        Me.PernamentAssetsNavigator.SuspendLayout
-        CType(Me.grdPernamentAssets,System.ComponentModel.ISupportInitialize).BeginInit
+        CType(Me.PermanentAssetsNavigator,System.ComponentModel.ISupportInitialize).BeginInit
+        Me.PermanentAssetsNavigator.SuspendLayout
+        CType(Me.grdPermanentAssets,System.ComponentModel.ISupportInitialize).BeginInit
         Me.SuspendLayout
         '
         'gbSearchCriteria
@@ -276,8 +276,8 @@ Partial Class frmSrodkiTrwaleWybor
         '
         Me.grbEmployers.Controls.Add(Me.btnCancel)
         Me.grbEmployers.Controls.Add(Me.btnOk)
-        Me.grbEmployers.Controls.Add(Me.PernamentAssetsNavigator)
-        Me.grbEmployers.Controls.Add(Me.grdPernamentAssets)
+        Me.grbEmployers.Controls.Add(Me.PermanentAssetsNavigator)
+        Me.grbEmployers.Controls.Add(Me.grdPermanentAssets)
         Me.grbEmployers.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grbEmployers.Location = New System.Drawing.Point(0, 99)
         Me.grbEmployers.Name = "grbEmployers"
@@ -306,22 +306,22 @@ Partial Class frmSrodkiTrwaleWybor
         Me.btnOk.Text = "Wybierz"
         Me.btnOk.UseVisualStyleBackColor = true
         '
-        'PernamentAssetsNavigator
+        'PermanentAssetsNavigator
         '
-        Me.PernamentAssetsNavigator.AddNewItem = Nothing
-        Me.PernamentAssetsNavigator.CountItem = Me.BindingNavigatorCountItem
-        Me.PernamentAssetsNavigator.DeleteItem = Nothing
-        Me.PernamentAssetsNavigator.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.BindingNavigatorMoveFirstItem, Me.BindingNavigatorMovePreviousItem, Me.BindingNavigatorSeparator, Me.BindingNavigatorPositionItem, Me.BindingNavigatorCountItem, Me.BindingNavigatorSeparator1, Me.BindingNavigatorMoveNextItem, Me.BindingNavigatorMoveLastItem, Me.BindingNavigatorSeparator2, Me.tsbCreate, Me.ToolStripSeparator1, Me.tsbEdit, Me.ToolStripSeparator2})
-        Me.PernamentAssetsNavigator.Location = New System.Drawing.Point(3, 16)
-        Me.PernamentAssetsNavigator.MoveFirstItem = Me.BindingNavigatorMoveFirstItem
-        Me.PernamentAssetsNavigator.MoveLastItem = Me.BindingNavigatorMoveLastItem
-        Me.PernamentAssetsNavigator.MoveNextItem = Me.BindingNavigatorMoveNextItem
-        Me.PernamentAssetsNavigator.MovePreviousItem = Me.BindingNavigatorMovePreviousItem
-        Me.PernamentAssetsNavigator.Name = "PernamentAssetsNavigator"
-        Me.PernamentAssetsNavigator.PositionItem = Me.BindingNavigatorPositionItem
-        Me.PernamentAssetsNavigator.Size = New System.Drawing.Size(882, 25)
-        Me.PernamentAssetsNavigator.TabIndex = 10
-        Me.PernamentAssetsNavigator.Text = "BindingNavigator1"
+        Me.PermanentAssetsNavigator.AddNewItem = Nothing
+        Me.PermanentAssetsNavigator.CountItem = Me.BindingNavigatorCountItem
+        Me.PermanentAssetsNavigator.DeleteItem = Nothing
+        Me.PermanentAssetsNavigator.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.BindingNavigatorMoveFirstItem, Me.BindingNavigatorMovePreviousItem, Me.BindingNavigatorSeparator, Me.BindingNavigatorPositionItem, Me.BindingNavigatorCountItem, Me.BindingNavigatorSeparator1, Me.BindingNavigatorMoveNextItem, Me.BindingNavigatorMoveLastItem, Me.BindingNavigatorSeparator2, Me.tsbCreate, Me.ToolStripSeparator1, Me.tsbEdit, Me.ToolStripSeparator2})
+        Me.PermanentAssetsNavigator.Location = New System.Drawing.Point(3, 16)
+        Me.PermanentAssetsNavigator.MoveFirstItem = Me.BindingNavigatorMoveFirstItem
+        Me.PermanentAssetsNavigator.MoveLastItem = Me.BindingNavigatorMoveLastItem
+        Me.PermanentAssetsNavigator.MoveNextItem = Me.BindingNavigatorMoveNextItem
+        Me.PermanentAssetsNavigator.MovePreviousItem = Me.BindingNavigatorMovePreviousItem
+        Me.PermanentAssetsNavigator.Name = "PermanentAssetsNavigator"
+        Me.PermanentAssetsNavigator.PositionItem = Me.BindingNavigatorPositionItem
+        Me.PermanentAssetsNavigator.Size = New System.Drawing.Size(882, 25)
+        Me.PermanentAssetsNavigator.TabIndex = 10
+        Me.PermanentAssetsNavigator.Text = "BindingNavigator1"
         '
         'BindingNavigatorCountItem
         '
@@ -417,17 +417,17 @@ Partial Class frmSrodkiTrwaleWybor
         Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
         Me.ToolStripSeparator2.Size = New System.Drawing.Size(6, 25)
         '
-        'grdPernamentAssets
+        'grdPermanentAssets
         '
-        Me.grdPernamentAssets.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.grdPermanentAssets.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right),System.Windows.Forms.AnchorStyles)
-        Me.grdPernamentAssets.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.grdPernamentAssets.Location = New System.Drawing.Point(6, 44)
-        Me.grdPernamentAssets.Name = "grdPernamentAssets"
-        Me.grdPernamentAssets.ReadOnly = true
-        Me.grdPernamentAssets.Size = New System.Drawing.Size(872, 255)
-        Me.grdPernamentAssets.TabIndex = 9
+        Me.grdPermanentAssets.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.grdPermanentAssets.Location = New System.Drawing.Point(6, 44)
+        Me.grdPermanentAssets.Name = "grdPermanentAssets"
+        Me.grdPermanentAssets.ReadOnly = true
+        Me.grdPermanentAssets.Size = New System.Drawing.Size(872, 255)
+        Me.grdPermanentAssets.TabIndex = 9
         '
         'frmSrodkiTrwaleWybor
         '
@@ -442,10 +442,10 @@ Partial Class frmSrodkiTrwaleWybor
         Me.gbSearchCriteria.PerformLayout
         Me.grbEmployers.ResumeLayout(false)
         Me.grbEmployers.PerformLayout
-        CType(Me.PernamentAssetsNavigator,System.ComponentModel.ISupportInitialize).EndInit
-        Me.PernamentAssetsNavigator.ResumeLayout(false)
-        Me.PernamentAssetsNavigator.PerformLayout
-        CType(Me.grdPernamentAssets,System.ComponentModel.ISupportInitialize).EndInit
+        CType(Me.PermanentAssetsNavigator,System.ComponentModel.ISupportInitialize).EndInit
+        Me.PermanentAssetsNavigator.ResumeLayout(false)
+        Me.PermanentAssetsNavigator.PerformLayout
+        CType(Me.grdPermanentAssets,System.ComponentModel.ISupportInitialize).EndInit
         Me.ResumeLayout(false)
 
 End Sub
@@ -467,7 +467,7 @@ End Sub
     Friend WithEvents txtNumber As WinSRT.Sigma.myStringBox
     Friend WithEvents lblName As System.Windows.Forms.Label
     Friend WithEvents grbEmployers As System.Windows.Forms.GroupBox
-    Friend WithEvents PernamentAssetsNavigator As System.Windows.Forms.BindingNavigator
+    Friend WithEvents PermanentAssetsNavigator As System.Windows.Forms.BindingNavigator
     Friend WithEvents BindingNavigatorCountItem As System.Windows.Forms.ToolStripLabel
     Friend WithEvents BindingNavigatorMovePreviousItem As System.Windows.Forms.ToolStripButton
     Friend WithEvents BindingNavigatorSeparator As System.Windows.Forms.ToolStripSeparator
@@ -480,7 +480,7 @@ End Sub
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents tsbEdit As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents grdPernamentAssets As System.Windows.Forms.DataGridView
+    Friend WithEvents grdPermanentAssets As System.Windows.Forms.DataGridView
     Friend WithEvents BindingNavigatorMoveFirstItem As System.Windows.Forms.ToolStripButton
     Friend WithEvents btnCancel As System.Windows.Forms.Button
     Friend WithEvents btnOk As System.Windows.Forms.Button

@@ -16,7 +16,7 @@ Partial Public Class frmSrodkiTrwaleWybor
     Private rowEmployersIndex As Integer
 
     'variables to handle current row
-    Private currentPernamentAssetsId As Integer
+    Private currentPermanentAssetsId As Integer
     Private currentPersonalDataId As Integer
     Private isChoosen As Boolean
 
@@ -50,7 +50,7 @@ Partial Public Class frmSrodkiTrwaleWybor
     Private year As Integer
 
     'other forms
-    Private DeatailsForm As frmSrodkiTrwaleSzczegoly
+    Private DetailsForm As frmSrodkiTrwaleSzczegoly
 #End Region
 
 #End Region
@@ -62,7 +62,7 @@ Partial Public Class frmSrodkiTrwaleWybor
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
         ' Add any initialization after the InitializeComponent() call.
-        currentPernamentAssetsId = id
+        currentPermanentAssetsId = id
         year = iYear
     End Sub
     Private IsEdition As Boolean
@@ -76,14 +76,14 @@ Partial Public Class frmSrodkiTrwaleWybor
     ''' </summary>
     Public Sub SetPermanentAssetsId(ByVal id As Integer)
         SetIsEdition(False)
-        currentPernamentAssetsId = id
+        currentPermanentAssetsId = id
     End Sub
     Public Sub New(ByVal iYear As Integer)
 
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
         ' Add any initialization after the InitializeComponent() call.
-        currentPernamentAssetsId = -1
+        currentPermanentAssetsId = -1
         year = iYear
     End Sub
 
@@ -94,30 +94,30 @@ Partial Public Class frmSrodkiTrwaleWybor
     ''' details form is left as it is.
     ''' </summary>
     Public Sub ShowEventForm(ByVal isCreation As Boolean)
-        If DeatailsForm Is Nothing Then
+        If DetailsForm Is Nothing Then
             If isCreation Then
-                DeatailsForm = New frmSrodkiTrwaleSzczegoly(DAOPermanentAssets, year)
-                DeatailsForm.ShowDialog(Me)
+                DetailsForm = New frmSrodkiTrwaleSzczegoly(DAOPermanentAssets, year)
+                DetailsForm.ShowDialog(Me)
             Else
-                DeatailsForm = New frmSrodkiTrwaleSzczegoly(DAOPermanentAssets, currentPernamentAssetsId, year, False)
-                DeatailsForm.ShowDialog(Me)
+                DetailsForm = New frmSrodkiTrwaleSzczegoly(DAOPermanentAssets, currentPermanentAssetsId, year, False)
+                DetailsForm.ShowDialog(Me)
             End If
         Else
-            If Not DeatailsForm.Visible And Not DeatailsForm.IsDisposed Then
+            If Not DetailsForm.Visible And Not DetailsForm.IsDisposed Then
                 If Not isCreation Then
-                    DeatailsForm.SetPermanentAssetsId(currentPernamentAssetsId)
+                    DetailsForm.SetPermanentAssetsId(currentPermanentAssetsId)
                 Else
-                    DeatailsForm.SetIsEdition(False)
+                    DetailsForm.SetIsEdition(False)
                 End If
-                DeatailsForm.ShowDialog(Me)
-            ElseIf Not DeatailsForm.Visible And DeatailsForm.IsDisposed Then
+                DetailsForm.ShowDialog(Me)
+            ElseIf Not DetailsForm.Visible And DetailsForm.IsDisposed Then
 
                 If isCreation Then
-                    DeatailsForm = New frmSrodkiTrwaleSzczegoly(DAOPermanentAssets, year)
-                    DeatailsForm.ShowDialog(Me)
+                    DetailsForm = New frmSrodkiTrwaleSzczegoly(DAOPermanentAssets, year)
+                    DetailsForm.ShowDialog(Me)
                 Else
-                    DeatailsForm = New frmSrodkiTrwaleSzczegoly(DAOPermanentAssets, currentPernamentAssetsId, year, False)
-                    DeatailsForm.ShowDialog(Me)
+                    DetailsForm = New frmSrodkiTrwaleSzczegoly(DAOPermanentAssets, currentPermanentAssetsId, year, False)
+                    DetailsForm.ShowDialog(Me)
                 End If
 
             End If
@@ -127,7 +127,7 @@ Partial Public Class frmSrodkiTrwaleWybor
 #Region "Form actions"
 
     Private Sub tsbCreate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbCreate.Click
-        RefillGrid(grdPernamentAssets, PermanentAssetsView, Sub() ShowEventForm(True))
+        RefillGrid(grdPermanentAssets, PermanentAssetsView, Sub() ShowEventForm(True))
     End Sub
 #End Region
 
@@ -148,17 +148,17 @@ Partial Public Class frmSrodkiTrwaleWybor
         DAOUsagePlace.InitDAO(year, 6)
         InitComboBox()
         BindGridPermanentAssets()
-        grdPernamentAssets.Columns("id_srodek_trwaly").Visible = False
+        grdPermanentAssets.Columns("id_srodek_trwaly").Visible = False
         ' Focusing the grid lets Enter go straight to the KeyDown handler that confirms the
         ' choice.
-        grdPernamentAssets.Select()
+        grdPermanentAssets.Select()
     End Sub
 
     Private Sub BindGridPermanentAssets()
         'bind grid
         PermanentAssetsView = DAOPermanentAssets.GetDataTable().DefaultView
 
-        With grdPernamentAssets
+        With grdPermanentAssets
             .ColumnHeadersDefaultCellStyle.BackColor = Color.CornflowerBlue
             .DataSource = PermanentAssetsView
             ' Columns were already generated when DataSource was set, so Columns.Clear below
@@ -171,8 +171,8 @@ Partial Public Class frmSrodkiTrwaleWybor
             EmployersBindingSource.DataSource = PermanentAssetsView
             ' The navigator shares the form's BindingContext, so it sees the same currency
             ' managers as the rest of the form.
-            PernamentAssetsNavigator.BindingContext = Me.BindingContext
-            PernamentAssetsNavigator.BindingSource = EmployersBindingSource
+            PermanentAssetsNavigator.BindingContext = Me.BindingContext
+            PermanentAssetsNavigator.BindingSource = EmployersBindingSource
 
             ' Only this control's FormatProvider is used. The mask itself is never applied to the
             ' cells.
@@ -185,27 +185,27 @@ Partial Public Class frmSrodkiTrwaleWybor
             colPermanentAssetsId.Name = "id_srodek_trwaly"
             colPermanentAssetsId.Width = 100
             colPermanentAssetsId.Visible = False
-            grdPernamentAssets.Columns.Add(colPermanentAssetsId)
+            grdPermanentAssets.Columns.Add(colPermanentAssetsId)
 
             Dim colCode As New DataGridViewTextBoxColumn
             colCode.DataPropertyName = "klrst"
             colCode.HeaderText = "Krst"
             colCode.Width = 30
-            grdPernamentAssets.Columns.Add(colCode)
+            grdPermanentAssets.Columns.Add(colCode)
 
             Dim colNumber As New DataGridViewTextBoxColumn
             colNumber.DataPropertyName = "numer_inwentarzowy"
             colNumber.HeaderText = "Numer inwentarzowy"
             colNumber.Width = 50
             colNumber.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
-            grdPernamentAssets.Columns.Add(colNumber)
+            grdPermanentAssets.Columns.Add(colNumber)
 
-            Dim colDescripton As New DataGridViewTextBoxColumn
-            colDescripton.DataPropertyName = "nazwa"
-            colDescripton.HeaderText = "Nazwa"
-            colDescripton.Width = 300
-            colDescripton.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
-            grdPernamentAssets.Columns.Add(colDescripton)
+            Dim colDescription As New DataGridViewTextBoxColumn
+            colDescription.DataPropertyName = "nazwa"
+            colDescription.HeaderText = "Nazwa"
+            colDescription.Width = 300
+            colDescription.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill
+            grdPermanentAssets.Columns.Add(colDescription)
 
             Dim colDateFrom As New CalendarColumn
             colDateFrom.DataPropertyName = "data_powstania"
@@ -217,7 +217,7 @@ Partial Public Class frmSrodkiTrwaleWybor
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                 .SortMode = DataGridViewColumnSortMode.Automatic
             End With
-            grdPernamentAssets.Columns.Add(colDateFrom)
+            grdPermanentAssets.Columns.Add(colDateFrom)
 
             Dim colDateTo As New CalendarColumn
             colDateTo.DataPropertyName = "data_nabycia"
@@ -229,7 +229,7 @@ Partial Public Class frmSrodkiTrwaleWybor
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                 .SortMode = DataGridViewColumnSortMode.Automatic
             End With
-            grdPernamentAssets.Columns.Add(colDateTo)
+            grdPermanentAssets.Columns.Add(colDateTo)
 
             Dim colPercent As New DataGridViewTextBoxColumn
             colPercent.DataPropertyName = "stawka"
@@ -238,7 +238,7 @@ Partial Public Class frmSrodkiTrwaleWybor
             ' N2 shows two decimals in the current culture, e.g. 12.5 becomes 12.50, or 12,50
             ' under Polish settings.
             colPercent.DefaultCellStyle.Format = "N2"
-            grdPernamentAssets.Columns.Add(colPercent)
+            grdPermanentAssets.Columns.Add(colPercent)
 
         End With
     End Sub
@@ -326,7 +326,7 @@ Partial Public Class frmSrodkiTrwaleWybor
             UsageId = CType(cmbUsages.SelectedValue, Integer)
             OwnerTypeId = CType(cmbOwnerType.SelectedValue, Integer)
             UsagePlaceId = CType(cmbPlace.SelectedValue, Integer)
-            RefillGrid(grdPernamentAssets, PermanentAssetsView, Sub() DAOPermanentAssets.Reload(year, sName, AmortizationTypeId, ResponsiblePersonsId, DestinationId, UsageId, OwnerTypeId, UsagePlaceId))
+            RefillGrid(grdPermanentAssets, PermanentAssetsView, Sub() DAOPermanentAssets.Reload(year, sName, AmortizationTypeId, ResponsiblePersonsId, DestinationId, UsageId, OwnerTypeId, UsagePlaceId))
         Catch ex As Exception
             ' On failure the grid keeps the previous results.
             SigmaEST.ExceptionHandling(ex)
@@ -382,15 +382,15 @@ Partial Public Class frmSrodkiTrwaleWybor
     ''' over the same view, so the two keep separate positions. This handler copies the grid row to
     ''' the binding source, except when the move came from a navigator button.
     ''' </summary>
-    Private Sub grdPernamentAssets_CellEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdPernamentAssets.CellEnter
+    Private Sub grdPermanentAssets_CellEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdPermanentAssets.CellEnter
         ' Once chosen the id stays: Mono's grid still moves on an Enter that KeyDown marked handled.
         If isChoosen Then Return
         rowEmployersIndex = e.RowIndex
-        If grdPernamentAssets.Rows(e.RowIndex) IsNot Nothing Then
-            If grdPernamentAssets.Rows(e.RowIndex).Cells.Count > 1 Then
+        If grdPermanentAssets.Rows(e.RowIndex) IsNot Nothing Then
+            If grdPermanentAssets.Rows(e.RowIndex).Cells.Count > 1 Then
                 ' A DBNull id keeps the previously stored id instead of overwriting it.
-                If grdPernamentAssets.Rows(e.RowIndex).Cells("id_srodek_trwaly").Value IsNot DBNull.Value Then
-                    currentPernamentAssetsId = CInt(grdPernamentAssets.Rows(e.RowIndex).Cells("id_srodek_trwaly").Value)
+                If grdPermanentAssets.Rows(e.RowIndex).Cells("id_srodek_trwaly").Value IsNot DBNull.Value Then
+                    currentPermanentAssetsId = CInt(grdPermanentAssets.Rows(e.RowIndex).Cells("id_srodek_trwaly").Value)
                 End If
                 If (Not IsNavigationAction) Then
                     EmployersBindingSource.Position = e.RowIndex
@@ -407,8 +407,8 @@ Partial Public Class frmSrodkiTrwaleWybor
 
     Private Sub tsbEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbEdit.Click
         ' -1 means no asset is known yet: nothing was preselected and no row has been entered.
-        If currentPernamentAssetsId <> -1 Then
-            RefillGrid(grdPernamentAssets, PermanentAssetsView, Sub() ShowEventForm(False))
+        If currentPermanentAssetsId <> -1 Then
+            RefillGrid(grdPermanentAssets, PermanentAssetsView, Sub() ShowEventForm(False))
         End If
     End Sub
 
@@ -417,7 +417,7 @@ Partial Public Class frmSrodkiTrwaleWybor
 #Region "Navigate"
 
     ''' <summary>
-    ''' isChoosen is set before Close so that GetCurrentPernamentAssetsId can read it after the
+    ''' isChoosen is set before Close so that GetCurrentPermanentAssetsId can read it after the
     ''' dialog returns.
     ''' </summary>
     Private Sub CloseApp(isCh As Boolean)
@@ -427,7 +427,7 @@ Partial Public Class frmSrodkiTrwaleWybor
     ''' <summary>
     ''' This also fires on header cells. The returned id is the one from the last row entered.
     ''' </summary>
-    Private Sub grdPernamentAssets_CellMouseDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles grdPernamentAssets.CellMouseDoubleClick
+    Private Sub grdPermanentAssets_CellMouseDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles grdPermanentAssets.CellMouseDoubleClick
         CloseApp(True)
     End Sub
 
@@ -437,9 +437,9 @@ Partial Public Class frmSrodkiTrwaleWybor
     ''' the last grid row entered, or the constructor's id (-1 with the year-only constructor) if no
     ''' row was entered.
     ''' </summary>
-    Public Function GetCurrentPernamentAssetsId() As Object
+    Public Function GetCurrentPermanentAssetsId() As Object
         If isChoosen Then
-            Return currentPernamentAssetsId
+            Return currentPermanentAssetsId
         Else
             Return Nothing
         End If
@@ -453,7 +453,7 @@ Partial Public Class frmSrodkiTrwaleWybor
         CloseApp(True)
     End Sub
 
-    Private Sub grdPernamentAssets_KeyDown(sender As Object, e As KeyEventArgs) Handles grdPernamentAssets.KeyDown
+    Private Sub grdPermanentAssets_KeyDown(sender As Object, e As KeyEventArgs) Handles grdPermanentAssets.KeyDown
         ' Only a plain Enter confirms; Enter with a modifier key does not match KeyData.
         If e.KeyData = Keys.Enter Then
             e.Handled = True

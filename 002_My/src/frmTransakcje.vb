@@ -110,7 +110,7 @@ Public Class frmTransakcje
     Private Sub tsbAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbAdd.Click
         Dim picker As New frmSrodkiTrwaleWybor(Year)
         picker.ShowDialog(Me)
-        Dim assetId As Object = picker.GetCurrentPernamentAssetsId()
+        Dim assetId As Object = picker.GetCurrentPermanentAssetsId()
         If assetId Is Nothing OrElse CInt(assetId) = -1 Then Return
         DAOPermanentAssets.RefreshDataSet()
 
