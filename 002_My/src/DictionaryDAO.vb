@@ -9,7 +9,7 @@ Public Class DictionaryDAO
 
     Const DICTIONARY_QUERY As String = "Select id_slownik, nazwa From TSlowniki"
     Const DICTIONARY_ROW_QUERY As String = "Select * From TSlownikiWiersze Where id_slownik = IsNull(@id_slownik, id_slownik)"
-    Const EMPLOYER_DICTIONARY_QUERY As String = _
+    Const ASSET_DICTIONARY_QUERY As String = _
         "Select * From TSlownikiSrodkaTrwalego Where id_srodek_trwaly = IsNull(@id_srodek_trwaly, id_srodek_trwaly)" & _
         " And id_slownik_wiersz In (" & _
         " Select id_slownik_wiersz From TSlownikiWiersze Where" & _
@@ -20,8 +20,8 @@ Public Class DictionaryDAO
     Dim DictionaryDA As SqlDataAdapter
     Dim RowDictionaryDA As SqlDataAdapter
     Dim RowCommand As SqlCommand
-    Dim EmpRowCommand As SqlCommand
-    Dim EmpDictionaryDA As SqlDataAdapter
+    Dim AssetRowCommand As SqlCommand
+    Dim AssetDictionaryDA As SqlDataAdapter
 
     Dim DictionaryDS As DataSet
 
@@ -35,13 +35,13 @@ Public Class DictionaryDAO
         ' Starts as DBNull so that the first fill loads the entries of every dictionary.
         RowCommand.Parameters.Add(New SqlParameter("id_slownik", DBNull.Value))
 
-        EmpRowCommand = New SqlCommand(EMPLOYER_DICTIONARY_QUERY, sqlConnection)
-        EmpRowCommand.Parameters.Add(New SqlParameter("id_srodek_trwaly", DBNull.Value))
-        EmpRowCommand.Parameters.Add(New SqlParameter("id_slownik", DBNull.Value))
+        AssetRowCommand = New SqlCommand(ASSET_DICTIONARY_QUERY, sqlConnection)
+        AssetRowCommand.Parameters.Add(New SqlParameter("id_srodek_trwaly", DBNull.Value))
+        AssetRowCommand.Parameters.Add(New SqlParameter("id_slownik", DBNull.Value))
 
         DictionaryDA = New SqlDataAdapter(command)
         RowDictionaryDA = New SqlDataAdapter(RowCommand)
-        EmpDictionaryDA = New SqlDataAdapter(EmpRowCommand)
+        AssetDictionaryDA = New SqlDataAdapter(AssetRowCommand)
 
         DictionaryDA.TableMappings.AddRange(New DataTableMapping() {New DataTableMapping("Table", "TSlowniki", _
                         New DataColumnMapping() {New DataColumnMapping("id_slownik", "id_slownik"), _
@@ -65,21 +65,21 @@ Public Class DictionaryDAO
         RowDictionaryCB.GetInsertCommand()
         RowDictionaryCB.GetDeleteCommand()
 
-        EmpDictionaryDA.TableMappings.AddRange(New DataTableMapping() {New DataTableMapping("Table", "TSlownikiSrodkaTrwalego", _
+        AssetDictionaryDA.TableMappings.AddRange(New DataTableMapping() {New DataTableMapping("Table", "TSlownikiSrodkaTrwalego", _
                         New DataColumnMapping() {New DataColumnMapping("id_slownik_srodek_trwaly", "id_slownik_srodek_trwaly"), _
                                                 New DataColumnMapping("id_srodek_trwaly", "id_srodek_trwaly"), _
                                                 New DataColumnMapping("id_slownik_wiersz", "id_slownik_wiersz"), _
                                                 New DataColumnMapping("opis", "opis")})})
 
-        Dim EmpDictionaryCB As New SqlCommandBuilder(EmpDictionaryDA)
-        EmpDictionaryCB.GetUpdateCommand()
-        EmpDictionaryCB.GetInsertCommand()
-        EmpDictionaryCB.GetDeleteCommand()
+        Dim AssetDictionaryCB As New SqlCommandBuilder(AssetDictionaryDA)
+        AssetDictionaryCB.GetUpdateCommand()
+        AssetDictionaryCB.GetInsertCommand()
+        AssetDictionaryCB.GetDeleteCommand()
 
         DictionaryDS = New DataSet()
         DictionaryDA.Fill(DictionaryDS, "TSlowniki")
         RowDictionaryDA.Fill(DictionaryDS, "TSlownikiWiersze")
-        EmpDictionaryDA.Fill(DictionaryDS, "TSlownikiSrodkaTrwalego")
+        AssetDictionaryDA.Fill(DictionaryDS, "TSlownikiSrodkaTrwalego")
 
     End Sub
 
@@ -154,7 +154,7 @@ Public Class DictionaryDAO
         DictionaryDS.Tables("TSlownikiWiersze").Clear()
         RowDictionaryDA.Fill(DictionaryDS, "TSlownikiWiersze")
         DictionaryDS.Tables("TSlownikiSrodkaTrwalego").Clear()
-        EmpDictionaryDA.Fill(DictionaryDS, "TSlownikiSrodkaTrwalego")
+        AssetDictionaryDA.Fill(DictionaryDS, "TSlownikiSrodkaTrwalego")
     End Sub
     Sub RefreshRowDictionary(ByVal id As Integer)
         ' The value stays on the command for every later fill, including RefreshAll. This class
@@ -165,21 +165,21 @@ Public Class DictionaryDAO
         RowDictionaryDA.Fill(DictionaryDS, "TSlownikiWiersze")
     End Sub
 
-    Sub RefreshEmpRowDictionary(ByVal dicId As Integer, ByVal empId As Integer)
+    Sub RefreshAssetRowDictionary(ByVal dicId As Integer, ByVal assetId As Integer)
         ' Both filters stay on the command, as in RefreshRowDictionary.
-        EmpRowCommand.Parameters("id_slownik").Value = dicId
-        EmpRowCommand.Parameters("id_srodek_trwaly").Value = empId
+        AssetRowCommand.Parameters("id_slownik").Value = dicId
+        AssetRowCommand.Parameters("id_srodek_trwaly").Value = assetId
 
         DictionaryDS.Tables("TSlownikiSrodkaTrwalego").Clear()
-        EmpDictionaryDA.Fill(DictionaryDS, "TSlownikiSrodkaTrwalego")
+        AssetDictionaryDA.Fill(DictionaryDS, "TSlownikiSrodkaTrwalego")
     End Sub
 
-    Sub RemoveEmpRowDictionary(ByVal id As Integer)
+    Sub RemoveAssetRowDictionary(ByVal id As Integer)
         For Each row As DataRow In DictionaryDS.Tables("TSlownikiSrodkaTrwalego").Rows
             ' As in RemoveDictionaryById, the saved delete leaves Rows, so the loop stops at once.
             If row("id_slownik_srodek_trwaly") = id Then
                 row.Delete()
-                EmpDictionaryDA.Update(DictionaryDS, "TSlownikiSrodkaTrwalego")
+                AssetDictionaryDA.Update(DictionaryDS, "TSlownikiSrodkaTrwalego")
                 Exit Sub
             End If
         Next
@@ -195,7 +195,7 @@ Public Class DictionaryDAO
         Next
     End Sub
 
-    Function GetEmpDictionaryDT() As DataTable
+    Function GetAssetDictionaryDT() As DataTable
         Return DictionaryDS.Tables("TSlownikiSrodkaTrwalego")
     End Function
 
@@ -203,13 +203,13 @@ Public Class DictionaryDAO
     ''' Works like SaveRowDictionaryChanges, but keyed on the asset id. The caller has to set
     ''' id_slownik_wiersz.
     ''' </summary>
-    Sub SaveEmpDictionaryChanges(ByVal empId As Integer)
+    Sub SaveAssetDictionaryChanges(ByVal assetId As Integer)
         For Each row As DataRow In DictionaryDS.Tables("TSlownikiSrodkaTrwalego").Rows
             If (row.RowState = DataRowState.Added AndAlso row("id_srodek_trwaly") Is DBNull.Value) Then
-                row("id_srodek_trwaly") = empId
+                row("id_srodek_trwaly") = assetId
             End If
         Next
-        EmpDictionaryDA.Update(DictionaryDS, "TSlownikiSrodkaTrwalego")
+        AssetDictionaryDA.Update(DictionaryDS, "TSlownikiSrodkaTrwalego")
     End Sub
 
 End Class

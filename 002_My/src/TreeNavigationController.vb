@@ -58,7 +58,7 @@ Public Class TreeNavigationController
     ''' Matching is exact and case-sensitive. A name that equals none of the constants does nothing,
     ''' so configured form names must match these constants.
     ''' </summary>
-    Public Sub ShowFormAfterDblClick(ByVal formName As String, ByVal employerCode As String)
+    Public Sub ShowFormAfterDblClick(ByVal formName As String, ByVal symbol As String)
         If (ACCOUNT_FORM.Equals(formName)) Then
             mainWindow.ShowAccountForm()
             Return
@@ -106,11 +106,11 @@ Public Class TreeNavigationController
 
     End Sub
 
-    Public Sub ShowFormAfterHotKeyPress(ByVal hotKey As String, ByVal employerCode As String)
+    Public Sub ShowFormAfterHotKeyPress(ByVal hotKey As String, ByVal symbol As String)
         ' A hot key that was never configured yields Nothing, which matches no form, so nothing
         ' opens. Hashtable keys are case-sensitive here.
         Dim formName As String = CType(HotKeys(hotKey), String)
-        ShowFormAfterDblClick(formName, employerCode)
+        ShowFormAfterDblClick(formName, symbol)
     End Sub
 
 End Class

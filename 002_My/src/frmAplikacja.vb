@@ -2,17 +2,10 @@ Imports System.Data.SqlClient
 
 Partial Public Class frmAplikacja
 
-    Private daEmployers As SqlDataAdapter
-    Private dsEmployers As DataSet
-    Private cmdEmployers As SqlCommand
-    Private daPersonalData As SqlDataAdapter
-    Private dtState As DataTable
-    Private dsPersonalData As DataSet
-    Private rowEmployersIndex As Integer
+    Private rowPermanentAssetsIndex As Integer
     Private currentPermanentAssetsId As Integer
 
 
-    Private currentPersonalDataId As Integer
     ''' <summary>
     ''' -1 means no grid row is current.
     ''' </summary>
@@ -20,7 +13,7 @@ Partial Public Class frmAplikacja
     Private currentRowIdCopy As Integer
     Private MainAppWin As WinSigmaEST
     Private PermanentAssetsView As DataView
-    Private EmployersBindingSource As New BindingSource
+    Private PermanentAssetsBindingSource As New BindingSource
     Private IsNavigationAction As Boolean
     Private IsFirstLoad As Boolean = True
     Private NavigationController As TreeNavigationController
@@ -48,10 +41,6 @@ Partial Public Class frmAplikacja
     Private WithEvents CtrlZ As Shortcut
     Private WithEvents AltO As Shortcut
     Private Symbol As String
-    Private Factory As String
-    Private Section As String
-    Private Department As String
-    Private StartWorkDate As String
     Private DAOBalancePeriod As BalancePeriodDAO
     Private DAOPermanentAssets As PermanentAssetsDAO
     Private DAOAccounts As AccountsDAO
@@ -103,11 +92,11 @@ Partial Public Class frmAplikacja
             .AutoGenerateColumns = False
             .Columns.Clear()
             'Bindingsource
-            EmployersBindingSource.DataSource = PermanentAssetsView
+            PermanentAssetsBindingSource.DataSource = PermanentAssetsView
             ' The navigator uses the form's BindingContext and its own BindingSource over the same
             ' view. CellEnter keeps that BindingSource's position in step with the grid.
             PermanentAssetsNavigator.BindingContext = Me.BindingContext
-            PermanentAssetsNavigator.BindingSource = EmployersBindingSource
+            PermanentAssetsNavigator.BindingSource = PermanentAssetsBindingSource
             'Define masks
             Dim maskedTextBox1 As New MaskedTextBox("00/00/0000")
             'Add columns
@@ -368,7 +357,7 @@ Partial Public Class frmAplikacja
 
     Private Sub BindingNavigatorMoveFirstItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BindingNavigatorMoveFirstItem.Click
         ' Set before moving so that the CellEnter raised by the move does not also set
-        ' EmployersBindingSource.Position.
+        ' PermanentAssetsBindingSource.Position.
         IsNavigationAction = True
         FirstRecord()
         IsNavigationAction = False
@@ -396,7 +385,7 @@ Partial Public Class frmAplikacja
     End Sub
 
     Private Sub grdPermanentAssets_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdPermanentAssets.CellEnter
-        rowEmployersIndex = e.RowIndex
+        rowPermanentAssetsIndex = e.RowIndex
         If grdPermanentAssets.Rows(e.RowIndex) IsNot Nothing Then
 
             ' The Cells.Count check skips rows before the manual columns exist, because the
@@ -415,7 +404,7 @@ Partial Public Class frmAplikacja
                 ' not written back from the row index. Otherwise the clicked row becomes the
                 ' binding source position.
                 If Not IsNavigationAction Then
-                    EmployersBindingSource.Position = e.RowIndex
+                    PermanentAssetsBindingSource.Position = e.RowIndex
                 End If
 
             End If

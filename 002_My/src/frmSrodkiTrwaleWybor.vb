@@ -6,18 +6,11 @@ Partial Public Class frmSrodkiTrwaleWybor
 #Region "Variables"
 #Region "Variables control"
 
-    Dim daEmployers As SqlDataAdapter
-    Dim dsEmployers As DataSet
-    Dim cmdEmployers As SqlCommand
-    Dim daPersonalData As SqlDataAdapter
-    Dim dtState As DataTable
-    Dim dsPersonalData As DataSet
     'position in grid
-    Private rowEmployersIndex As Integer
+    Private rowPermanentAssetsIndex As Integer
 
     'variables to handle current row
     Private currentPermanentAssetsId As Integer
-    Private currentPersonalDataId As Integer
     Private isChoosen As Boolean
 
 #End Region
@@ -25,16 +18,11 @@ Partial Public Class frmSrodkiTrwaleWybor
 #Region "Variables data"
 
     Private PermanentAssetsView As DataView 'for binding on grid
-    Private EmployersBindingSource As New BindingSource
+    Private PermanentAssetsBindingSource As New BindingSource
     Private IsNavigationAction As Boolean
     Private IsFirstLoad As Boolean = True
 
     Private NavigationController As TreeNavigationController
-    Private Symbol As String
-    Private Factory As String
-    Private Section As String
-    Private Department As String
-    Private StartWorkDate As String
     'Dao classes
     Private DAOBalancePeriod As New BalancePeriodDAO
     Private DAOPermanentAssets As New PermanentAssetsDAO
@@ -168,11 +156,11 @@ Partial Public Class frmSrodkiTrwaleWybor
             .Columns.Clear()
 
             'binding navigator
-            EmployersBindingSource.DataSource = PermanentAssetsView
+            PermanentAssetsBindingSource.DataSource = PermanentAssetsView
             ' The navigator shares the form's BindingContext, so it sees the same currency
             ' managers as the rest of the form.
             PermanentAssetsNavigator.BindingContext = Me.BindingContext
-            PermanentAssetsNavigator.BindingSource = EmployersBindingSource
+            PermanentAssetsNavigator.BindingSource = PermanentAssetsBindingSource
 
             ' Only this control's FormatProvider is used. The mask itself is never applied to the
             ' cells.
@@ -336,7 +324,7 @@ Partial Public Class frmSrodkiTrwaleWybor
 #Region "grid_navigation"
 
     ''' <summary>
-    ''' These move the grid's own currency manager, keyed by the view, not EmployersBindingSource.
+    ''' These move the grid's own currency manager, keyed by the view, not PermanentAssetsBindingSource.
     ''' CellEnter then carries the change over.
     ''' </summary>
     Private Sub FirstRecord()
@@ -378,14 +366,14 @@ Partial Public Class frmSrodkiTrwaleWybor
     End Sub
 
     ''' <summary>
-    ''' The grid is bound to PermanentAssetsView while the navigator uses EmployersBindingSource
+    ''' The grid is bound to PermanentAssetsView while the navigator uses PermanentAssetsBindingSource
     ''' over the same view, so the two keep separate positions. This handler copies the grid row to
     ''' the binding source, except when the move came from a navigator button.
     ''' </summary>
     Private Sub grdPermanentAssets_CellEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdPermanentAssets.CellEnter
         ' Once chosen the id stays: Mono's grid still moves on an Enter that KeyDown marked handled.
         If isChoosen Then Return
-        rowEmployersIndex = e.RowIndex
+        rowPermanentAssetsIndex = e.RowIndex
         If grdPermanentAssets.Rows(e.RowIndex) IsNot Nothing Then
             If grdPermanentAssets.Rows(e.RowIndex).Cells.Count > 1 Then
                 ' A DBNull id keeps the previously stored id instead of overwriting it.
@@ -393,7 +381,7 @@ Partial Public Class frmSrodkiTrwaleWybor
                     currentPermanentAssetsId = CInt(grdPermanentAssets.Rows(e.RowIndex).Cells("id_srodek_trwaly").Value)
                 End If
                 If (Not IsNavigationAction) Then
-                    EmployersBindingSource.Position = e.RowIndex
+                    PermanentAssetsBindingSource.Position = e.RowIndex
                 End If
             End If
             ' The flag is cleared after every cell entry, so it only suppresses the one CellEnter
