@@ -19,11 +19,11 @@ Module AccessUtil
         Dim Conn As SqlClient.SqlConnection = SigmaEST.GetSqlConnection
         Dim Cmd As SqlClient.SqlCommand = New SqlClient.SqlCommand("Select * From TUzytkownicy Where login = @login", Conn)
 
-        Dim ParSrodekID As SqlClient.SqlParameter = New SqlClient.SqlParameter
+        Dim ParLogin As SqlClient.SqlParameter = New SqlClient.SqlParameter
 
-        ParSrodekID.ParameterName = "login"
-        ParSrodekID.Value = StrLogin
-        Cmd.Parameters.Add(ParSrodekID)
+        ParLogin.ParameterName = "login"
+        ParLogin.Value = StrLogin
+        Cmd.Parameters.Add(ParLogin)
         Cmd.Connection = Conn
         Dim Reader As SqlClient.SqlDataReader = Cmd.ExecuteReader
 

@@ -57,8 +57,6 @@ Public Class AccountGroupsDAO
             IdGrupaKont.AutoIncrementSeed = -1
             TGrupyKont.Columns.Add(IdGrupaKont)
 
-            Dim dr As New DataTableReader(TGrupyKont)
-
             ' The parameter starts as DBNull and gets the year only here. A year without a balance
             ' period yields an empty table.
             Me.CommandSql.Parameters.Item("rok").Value = Me.BalanceYear

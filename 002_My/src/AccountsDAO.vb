@@ -60,8 +60,6 @@ Public Class AccountsDAO
             IdKonto.AutoIncrementSeed = -1
             TKonta.Columns.Add(IdKonto)
 
-            Dim dr As New DataTableReader(TKonta)
-
             Me.AccountDA.Fill(TKonta)
 
 

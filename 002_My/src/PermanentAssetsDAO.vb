@@ -86,9 +86,9 @@ Public Class PermanentAssetsDAO
 
            ' Calling the getters builds the commands now, so a missing key fails here rather than
            ' at the first save.
-           Dim UpdateCommand As SqlCommand = PermanentAssetsCB.GetUpdateCommand()
-           Dim InsertCommand As SqlCommand = PermanentAssetsCB.GetInsertCommand()
-           Dim DeleteCommand As SqlCommand = PermanentAssetsCB.GetDeleteCommand()
+           PermanentAssetsCB.GetUpdateCommand()
+           PermanentAssetsCB.GetInsertCommand()
+           PermanentAssetsCB.GetDeleteCommand()
 
            ' A failure before this point leaves the dataset unset on a first call, so the other
            ' methods need InitDAO to have succeeded.

@@ -26,12 +26,12 @@ Public Class PlacesDAO
                                                 New DataColumnMapping("opis", "opis")})})
             ' Przekazanie argumentu w formie obiektu DataAdapter ekonomizuje stworzenie nowego obiektu połączenia
             ' (jeżeli oba polecenia odwołują się do tej samej bazy danych) oraz zapytanie o schemat bazy.
-            Dim TerytorialnaCb As New SqlCommandBuilder(daPlaces)
+            Dim PlacesCb As New SqlCommandBuilder(daPlaces)
 
             ' Odbierz komendy update, insert i delete
-            Dim updateCommand As SqlCommand = TerytorialnaCb.GetUpdateCommand()
-            Dim insertCommand As SqlCommand = TerytorialnaCb.GetInsertCommand()
-            Dim deleteCommand As SqlCommand = TerytorialnaCb.GetDeleteCommand()
+            PlacesCb.GetUpdateCommand()
+            PlacesCb.GetInsertCommand()
+            PlacesCb.GetDeleteCommand()
 
             ' Stwórz nowy dataset
             dsPlaces = New DataSet

@@ -35,9 +35,9 @@ Public Class SystemParametersDAO
             Dim SystemParamsCb As New SqlCommandBuilder(daSystemParams)
 
             ' Odbierz komendy update, insert i delete
-            Dim updateCommand As SqlCommand = SystemParamsCb.GetUpdateCommand()
-            Dim insertCommand As SqlCommand = SystemParamsCb.GetInsertCommand()
-            Dim deleteCommand As SqlCommand = SystemParamsCb.GetDeleteCommand()
+            SystemParamsCb.GetUpdateCommand()
+            SystemParamsCb.GetInsertCommand()
+            SystemParamsCb.GetDeleteCommand()
 
             ' Stwórz nowy dataset
             dsSystemParams = New DataSet
@@ -146,7 +146,7 @@ Public Class SystemParametersDAO
         ' A SqlParameter whose Value is Nothing is not sent at all and the command fails, so a
         ' missing user becomes an empty string.
         delCommand.Parameters.Add(New SqlParameter("login", If(currentUser, String.Empty)))
-        Dim rows As Integer = delCommand.ExecuteNonQuery()
+        delCommand.ExecuteNonQuery()
 
     End Sub
 

@@ -104,15 +104,12 @@ Public Class XmlManager
     ''' </summary>
     Private Function LoadPathToSaveXML() As String
 
-        Dim tempStr As String
-        Dim ds As New DataSetWspolne
         KonfiguracjaTableAdapter = New DataSetWspolneTableAdapters.TKonfiguracjaTableAdapter()
         KonfiguracjaTableAdapter.Connection = GetSqlConnection()
         table = New DataSetWspolne.TKonfiguracjaDataTable
         KonfiguracjaTableAdapter.Fill(table)
         If (table.Count > 0 And table.FindByklucz("Export\Import do XML") IsNot Nothing) Then
-            tempStr = table.FindByklucz("Export\Import do XML").Item(1).ToString()
-            Return tempStr
+            Return table.FindByklucz("Export\Import do XML").Item(1).ToString()
         End If
 
     End Function
