@@ -80,7 +80,7 @@ Public Class WinSigmaEST
         End If
     End Sub
 
-    Private Sub ExitToolsStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
+    Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
         Application.Exit()
     End Sub
 
@@ -369,7 +369,7 @@ Public Class WinSigmaEST
         Me.ShowClassificatorsForm()
     End Sub
 
-    Private Sub miData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItemTransactions.Click
+    Private Sub menuItemTransactions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menuItemTransactions.Click
         Me.ShowTransactionsForm()
     End Sub
 

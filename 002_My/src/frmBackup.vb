@@ -20,7 +20,7 @@ Public Class frmBackup
         KonfiguracjaTableAdapter.Connection = SigmaEST.GetSqlConnection
     End Sub
 
-    Private Sub FormTeksty_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmBackup_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Try
             Me.KonfiguracjaTableAdapter.Fill(Me.DataSetWspolne.TKonfiguracja)
 

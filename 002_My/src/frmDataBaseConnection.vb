@@ -37,7 +37,7 @@ Public Class frmDataBaseConnection
         SetChoosedDataBaseConnection(dic(idx))
         Me.Close()
     End Sub
-    Private Sub frmLogin_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmDataBaseConnection_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Locks the window at its size when loaded.
         Me.MaximumSize = Me.Size
         Me.MinimumSize = Me.Size

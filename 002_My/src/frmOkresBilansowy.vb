@@ -118,7 +118,7 @@ Public Class frmOkresBilansowy
 
     End Function
 
-    Private Sub btSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btSet.Click
+    Private Sub btSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btSet.Click
 
 
         Try
@@ -213,7 +213,7 @@ Public Class frmOkresBilansowy
     ''' </summary>
     Private Sub cmbBalancePeriods_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbBalancePeriods.KeyDown
         If e.KeyData = Keys.Enter AndAlso btSet.Enabled Then
-            Me.btSave_Click(sender, e)
+            Me.btSet_Click(sender, e)
         End If
     End Sub
 End Class

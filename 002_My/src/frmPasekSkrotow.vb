@@ -39,7 +39,7 @@ Public Class frmPasekSkrotow
 
     End Sub
 
-    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles btClassificator.Click
+    Private Sub btClassificator_Click(sender As System.Object, e As System.EventArgs) Handles btClassificator.Click
 
         mainWindow.ShowClassificatorsForm()
 

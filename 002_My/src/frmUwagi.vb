@@ -121,7 +121,7 @@ Public Class frmUwagi
 
     End Sub
 
-    Private Sub Escp_Press(s As Object, e As Shortcut.HotKeyEventArgs) Handles Esc.Press
+    Private Sub Esc_Press(s As Object, e As Shortcut.HotKeyEventArgs) Handles Esc.Press
         Close()
         ' The shortcut is released only after Close has run.
         Esc.Dispose()

@@ -28,13 +28,13 @@ Public Class frmkonfiguracja2
 
     End Sub
 
-    Private Sub FormKonfiguracja_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frmkonfiguracja2_Load(sender As Object, e As EventArgs) Handles Me.Load
 
         Me.TKonfiguracjaTableAdapter.Fill(Me.DataSetWspolne.TKonfiguracja)
 
     End Sub
 
-    Private Sub FormKonfiguracja_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmkonfiguracja2_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
         ' Validate and EndEdit push the edit still open in the grid into the row, so that it counts
         ' as a change and Update writes it too. Mono's Validate does nothing, so the grid ends its
