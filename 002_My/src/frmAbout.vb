@@ -4,7 +4,7 @@ Public Class frmAbout
     ''' <summary>
     ''' When True, closing this window in any way also exits the application.
     ''' </summary>
-    Private val As Boolean = False
+    Private exitOnClose As Boolean = False
 
     Public Sub New()
 
@@ -15,13 +15,13 @@ Public Class frmAbout
 
     End Sub
 
-    Public Sub New(ByVal iVal As Boolean)
+    Public Sub New(ByVal iExitOnClose As Boolean)
 
         ' This call is required by the designer.
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
-        val = iVal
+        exitOnClose = iExitOnClose
     End Sub
 
     Private Sub btCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btCancel.Click
@@ -59,7 +59,7 @@ Public Class frmAbout
     End Sub
 
     Private Sub CloseApp()
-        If val Then
+        If exitOnClose Then
             Application.Exit()
         End If
     End Sub

@@ -30,12 +30,12 @@ Public Class frmBackup
             Dim folderArchiwizacji As String = ""
 
             Try
-                For Each roww As DataRow In DataSetWspolne.TKonfiguracja.Rows
+                For Each row As DataRow In DataSetWspolne.TKonfiguracja.Rows
                     ' When the key repeats, the last matching row wins.
-                    If roww("klucz").ToString.Trim = "katalog_archiwizacji" Then
-                        wiersz = roww
+                    If row("klucz").ToString.Trim = "katalog_archiwizacji" Then
+                        wiersz = row
                     End If
-                Next roww
+                Next row
                 ' With no matching row wiersz is Nothing and this throws; the folder stays empty
                 ' and the button is disabled below.
                 folderArchiwizacji = wiersz.wartosc
@@ -116,7 +116,7 @@ Public Class frmBackup
 
     Private Sub Komunikat(tekst As String)
         ' CR LF is needed for a line break in a multiline TextBox.
-        TextBoxTekst.Text = TextBoxTekst.Text & tekst & Chr(13) & Chr(10)
+        TextBoxTekst.Text = TextBoxTekst.Text & tekst & ENDL
         ' Caret at the end plus ScrollToCaret keeps the newest message in view.
         TextBoxTekst.Select(Len(TextBoxTekst.Text), 0)
         TextBoxTekst.ScrollToCaret()

@@ -63,7 +63,7 @@ Public Class frmDataBaseConnection
         dic = New Dictionary(Of String, ItemListXML)
         Dim xmlDb As ConfigXML
         For Each xmlDb In listDb
-            Dim itl As New ItemListXML With
+            Dim item As New ItemListXML With
                 {.DataBase = xmlDb.GetSection("databasename").GetValue,
                  .Server = xmlDb.GetSection("server").GetValue,
                  .IntegratedSec = xmlDb.GetSection("integratedSecurity").GetValue,
@@ -74,7 +74,7 @@ Public Class frmDataBaseConnection
             }
             ' Key is the database name with the server in brackets, e.g. ST on SQL01 gives "ST
             ' (SQL01)"; two sections with the same pair make Add throw.
-            dic.Add(itl.DataBase + " (" + itl.Server + ")", itl)
+            dic.Add(item.DataBase + " (" + item.Server + ")", item)
             ' The list is rebound after every added entry; with no database sections it is never
             ' bound.
             SetListBoxes()

@@ -7,7 +7,7 @@ Public Class frmKonfiguracja
     Dim dic As Dictionary(Of String, ItemListXML)
     Dim idx As String
     Dim binding As BindingSource
-    Dim connStr As SqlConnection
+    Dim connection As SqlConnection
     Dim firstTime As Boolean
     Dim flag As Boolean = True
 
@@ -33,7 +33,7 @@ Public Class frmKonfiguracja
         SetTextBoxes()
         ' This is read once, so SaveSettings compares against the connection in use when the form
         ' opened.
-        connStr = SigmaEST.GetSqlConnection
+        connection = SigmaEST.GetSqlConnection
         ' This raises SelectedIndexChanged, which sets idx and refills the fields from the first
         ' list entry, replacing what SetTextBoxes just read.
         lbDataBaseList.SelectedIndex = 0
@@ -278,7 +278,7 @@ Public Class frmKonfiguracja
     ''' </summary>
     Private Function CheckIfConnectionIsStillExistsInList() As Boolean
         Dim chk As String
-        chk = connStr.Database + " (" + connStr.DataSource + ")"
+        chk = connection.Database + " (" + connection.DataSource + ")"
 
         For Each key As String In dic.Keys
             If dic(key).DataBase + " (" + dic(key).Server + ")" = chk Then
