@@ -57,7 +57,7 @@ Public Class frmOkresBilansowy
     ''' <summary>
     ''' The mode depends only on whether the DAO table has any rows.
     ''' </summary>
-    Private Sub frmWybórOkresuBilansowego_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmOkresBilansowy_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Inicjalizacja DAO
         Me.DAO.InitDAO()
         'Sprawdza czy w bazie są wartosci

@@ -6,8 +6,8 @@ Imports System.Data.SqlClient
 ''' </summary>
 Public Class frmPrzeniesienieBo
 
-    Private DAO As BalancePeriodDAO
-    Private DAO2 As BalancePeriodDAO
+    Private DAOFrom As BalancePeriodDAO
+    Private DAOTo As BalancePeriodDAO
     Private IsCreationMode As Boolean
     Private MainAppWindow As WinSigmaEST
 
@@ -15,10 +15,10 @@ Public Class frmPrzeniesienieBo
         ' This call is required by the designer.
         InitializeComponent()
         ' Add any initialization after the InitializeComponent() call.
-        DAO = New BalancePeriodDAO
+        DAOFrom = New BalancePeriodDAO
         ' Each combo box gets its own table. Two combos bound to the same DataTable would share
         ' one position and always show the same year.
-        DAO2 = New BalancePeriodDAO
+        DAOTo = New BalancePeriodDAO
         Me.MainAppWindow = mainAppWin
     End Sub
 
@@ -30,11 +30,11 @@ Public Class frmPrzeniesienieBo
         Me.Close()
     End Sub
 
-    Private Sub frmWybórOkresuBilansowego_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        DAO.InitDAO()
-        DAO2.InitDAO()
+    Private Sub frmPrzeniesienieBo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        DAOFrom.InitDAO()
+        DAOTo.InitDAO()
         ' With no balance years in the table the combo boxes stay unbound.
-        If DAO.GetDataTable.Rows.Count > 0 Then
+        If DAOFrom.GetDataTable.Rows.Count > 0 Then
             IsCreationMode = False
             StartEditMode()
         Else
@@ -43,14 +43,14 @@ Public Class frmPrzeniesienieBo
     End Sub
 
     Private Sub StartEditMode()
-        cmbBalancePeriodsFrom.DataSource = DAO.GetDataTable
+        cmbBalancePeriodsFrom.DataSource = DAOFrom.GetDataTable
         cmbBalancePeriodsFrom.ValueMember = "rok"
         cmbBalancePeriodsFrom.DisplayMember = "rok"
         ' Both combos start on the main window's current balance year, so an unchanged pair passes
         ' the year-order check.
         cmbBalancePeriodsFrom.SelectedValue = MainAppWindow.GetBalancePeriod()
 
-        cmbBalancePeriodsTo.DataSource = DAO2.GetDataTable
+        cmbBalancePeriodsTo.DataSource = DAOTo.GetDataTable
         cmbBalancePeriodsTo.ValueMember = "rok"
         cmbBalancePeriodsTo.DisplayMember = "rok"
         cmbBalancePeriodsTo.SelectedValue = MainAppWindow.GetBalancePeriod()

@@ -56,7 +56,7 @@ Public Class frmZamkniecieMiesiaca
     ''' <summary>
     ''' The constructor passes 0 when closing a month and 1 when reopening one.
     ''' </summary>
-    Private Function GetLastMonth(ByVal isCloseMonth As Integer)
+    Private Function GetLastMonth(ByVal isClosed As Integer)
         Try
             Dim con As SqlConnection = SigmaEST.GetSqlConnection
             Try
@@ -64,7 +64,7 @@ Public Class frmZamkniecieMiesiaca
                 Dim com As New SqlCommand(query, con)
 
                 com.Parameters.Add("@rok", SqlDbType.Int).Value = Me.year
-                com.Parameters.Add("@zamkniety", SqlDbType.Int).Value = isCloseMonth
+                com.Parameters.Add("@zamkniety", SqlDbType.Int).Value = isClosed
 
                 Dim toReturn As String = com.ExecuteScalar
 
