@@ -18,9 +18,6 @@ Public Class frmSrodkiTrwaleSzczegoly
     Dim DAOUsagePlace As ClassificatorsDAO
     Dim DAOBalancePeriod As BalancePeriodDAO
     Dim IsInfo As Boolean
-    Dim TabRegistered As Boolean = False
-    Dim TabRegistered2 As Boolean = False
-    Dim TabRegistered3 As Boolean = False
     Dim isAccepted As Boolean = True
     Dim isAccepted1 As Boolean = True
     Dim isFirstTimeRunning As Boolean = True
@@ -135,7 +132,7 @@ Public Class frmSrodkiTrwaleSzczegoly
         DAOHelpAccounts.InitDAO(Year)
         DAOAccountGroups.InitDAO(Year)
         ' The second argument is the only thing that tells the six ClassificatorsDAO instances
-        ' apart. Each instance must stay paired with the combo that InitComobos fills from it.
+        ' apart. Each instance must stay paired with the combo that InitCombos fills from it.
         Me.DAOAmortizationTypes.InitDAO(Year, 1)
         Me.DAOResponsiblePersons.InitDAO(Year, 2)
         Me.DAODestinations.InitDAO(Year, 3)
@@ -145,7 +142,7 @@ Public Class frmSrodkiTrwaleSzczegoly
         Me.DAOBalancePeriod.InitDAO()
     End Sub
 
-    Private Sub InitComobos()
+    Private Sub InitCombos()
         ' Both start enabled. The lock between them is applied only later, by their
         ' SelectedValueChanged handlers.
         Me.cmbAccountGroup.Enabled = True
@@ -269,7 +266,7 @@ Public Class frmSrodkiTrwaleSzczegoly
         isModified = False
         isFirstTimeRunning = True
         Me.InitDAOs()
-        Me.InitComobos()
+        Me.InitCombos()
         Me.BalancePeriodId = Me.DAOBalancePeriod.GetBalancePeriodId(Me.Year)
 
         If Me.IsEdition Then
@@ -586,7 +583,7 @@ Public Class frmSrodkiTrwaleSzczegoly
 
     End Sub
 
-    Private Sub grdEmpDictionaries_DataError(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs)
+    Private Sub grdAssetDictionaries_DataError(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs)
         ExceptionHandling(e.Exception)
     End Sub
 
