@@ -71,7 +71,7 @@ Public Class frmBackup
 
                 ' The server's progress messages arrive as InfoMessage events on the connection
                 ' and are written to the text box while the backup runs.
-                AddHandler CType(SigmaEST.GetSqlConnection, SqlConnection).InfoMessage, AddressOf Me.OnInfoMessage
+                AddHandler SigmaEST.GetSqlConnection().InfoMessage, AddressOf Me.OnInfoMessage
 
                 Try
                     ' Only a return of 1 counts as success; the button then becomes Zamknij and
@@ -89,7 +89,7 @@ Public Class frmBackup
                     Komunikat("Wystąpił problem z utworzeniem archiwum !")
                 End Try
 
-                RemoveHandler CType(SigmaEST.GetSqlConnection, SqlConnection).InfoMessage, AddressOf Me.OnInfoMessage
+                RemoveHandler SigmaEST.GetSqlConnection().InfoMessage, AddressOf Me.OnInfoMessage
             Else
                 Me.Close()
             End If
@@ -100,7 +100,7 @@ Public Class frmBackup
         End Try
         ' Removing a handler that is not attached does nothing, so repeating it here also covers
         ' the outer catch path.
-        RemoveHandler CType(SigmaEST.GetSqlConnection, SqlConnection).InfoMessage, AddressOf Me.OnInfoMessage
+        RemoveHandler SigmaEST.GetSqlConnection().InfoMessage, AddressOf Me.OnInfoMessage
     End Sub
 
     Private Sub MyButtonAnuluj_Click(sender As System.Object, e As System.EventArgs) Handles MyButtonAnuluj.Click

@@ -107,7 +107,7 @@ Public Class frmKonfiguracja
     Private Sub SetTextBoxes()
         tbDataBase.Text = db.GetSection("databasename").GetValue
         tbServer.Text = db.GetSection("server").GetValue
-        cbIS.Checked = IIf(db.GetSection("integratedSecurity").GetValue = "SSPI", True, False)
+        cbIS.Checked = (db.GetSection("integratedSecurity").GetValue = "SSPI")
 
         If db.GetSection("user") Is Nothing Then
             tbUser.Text = ""
@@ -139,7 +139,7 @@ Public Class frmKonfiguracja
             Dim item As ItemListXML = dic.Item(iKey)
             tbDataBase.Text = item.DataBase
             tbServer.Text = item.Server
-            cbIS.Checked = IIf(item.IntegratedSec = "SSPI", True, False)
+            cbIS.Checked = (item.IntegratedSec = "SSPI")
 
             If String.IsNullOrEmpty(item.User) And cbIS.Checked = False Then
                 tbUser.Text = ""

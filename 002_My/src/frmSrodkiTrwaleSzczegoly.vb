@@ -92,20 +92,20 @@ Public Class frmSrodkiTrwaleSzczegoly
                 CType(ctr, myComboBox).Enabled = IIf(isInfo, False, CType(ctr, myComboBox).Enabled)
                 CType(ctr, myComboBox).BackColor = Color.White
             ElseIf TypeOf ctr Is myIntegerBox Then
-                CType(ctr, myIntegerBox).ReadOnly = IIf(isInfo, True, False)
+                CType(ctr, myIntegerBox).ReadOnly = isInfo
                 CType(ctr, myIntegerBox).BackColor = Color.White
             ElseIf TypeOf ctr Is myStringBox Then
-                CType(ctr, myStringBox).ReadOnly = IIf(isInfo, True, False)
+                CType(ctr, myStringBox).ReadOnly = isInfo
                 CType(ctr, myStringBox).BackColor = Color.White
             ElseIf TypeOf ctr Is myDecimalBox Then
-                CType(ctr, myDecimalBox).ReadOnly = IIf(isInfo, True, False)
+                CType(ctr, myDecimalBox).ReadOnly = isInfo
                 CType(ctr, myDecimalBox).BackColor = Color.White
             ElseIf TypeOf ctr Is myDataTimePicker Then
-                CType(ctr, myDataTimePicker).Enabled = IIf(isInfo, False, True)
+                CType(ctr, myDataTimePicker).Enabled = Not isInfo
             End If
             SetInfoFormRec(ctr, isInfo)
         Next
-        btSave.Visible = IIf(isInfo, False, True)
+        btSave.Visible = Not isInfo
     End Sub
 
     ''' <summary>
