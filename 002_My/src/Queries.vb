@@ -6,6 +6,6 @@ Module Queries
         "Where id_okres_bilansowy = @okres_bilansowy And id_rodzaj_transakcji = @id_rodzaj_transakcji"
 
     ''' <summary>The version of the database, shown in the about window.</summary>
-    Public Const QueryVersionControler As String = "Select top 1 wartosc_s From TParametrySystemu Where nazwa = 'wersja_bazy_danych'"
+    Public Const QueryVersionController As String = "Select top 1 wartosc_s From TParametrySystemu Where nazwa = 'wersja_bazy_danych'"
 
 End Module

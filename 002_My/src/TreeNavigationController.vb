@@ -12,7 +12,7 @@ Public Class TreeNavigationController
     Private Const ACCOUNT_FORM As String = "frmKonta"
     Private Const TRANSACTION_FORM As String = "frmTransakcje"
     Private Const BILANCE_FORM As String = "frmBilans"
-    Private Const CLASIFICATOR_FORM As String = "frmKlasyfikatory"
+    Private Const CLASSIFICATOR_FORM As String = "frmKlasyfikatory"
     Private Const SYSTEMPARAMS_FORM As String = "frmParametry"
     Private Const REPORTS_FORM As String = "frmRaporty"
     Private Const EVENTS_FORM As String = "frmZdarzenia"
@@ -74,7 +74,7 @@ Public Class TreeNavigationController
             Return
         End If
 
-        If (CLASIFICATOR_FORM.Equals(formName)) Then
+        If (CLASSIFICATOR_FORM.Equals(formName)) Then
             mainWindow.ShowClassificatorsForm()
             Return
         End If

@@ -42,7 +42,7 @@ Public Class frmAbout
         Dim cmd As SqlCommand
         conn = SigmaEST.GetSqlConnection
         Dim resultValue As String = "0"
-        Dim sql As String = Queries.QueryVersionControler
+        Dim sql As String = Queries.QueryVersionController
 
         cmd = New SqlCommand(sql, conn)
         Try
